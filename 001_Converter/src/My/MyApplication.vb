@@ -1,0 +1,25 @@
+Namespace My
+Partial Friend Class MyApplication
+
+	Protected Friend Sub UC_Startup() Handles Me.Startup
+		With My.Application
+			' Only the first argument is checked, and the ".epf" match is case-sensitive.
+			If .CommandLineArgs.Count > 0 AndAlso CommandLineArgs(0).EndsWith(".epf") _
+				AndAlso FileIO.FileSystem.FileExists(.CommandLineArgs(0)) Then
+				' My.Forms.main is the same default instance later set as MainForm, so the file
+				' loads into the shown window.
+				My.Forms.main.Read_EPF(CommandLineArgs(0), "")
+			End If
+		End With
+	End Sub
+	Private Sub UC_Fail() Handles Me.UnhandledException
+		MessageBox.Show("Unit Converter suffered a fatal error and will now close.", My.Forms.main.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+		End
+	End Sub
+
+	Protected Friend Sub UC_SNI() Handles Me.StartupNextInstance
+		UC_Startup()
+	End Sub
+
+End Class
+End Namespace
