@@ -1,6 +1,7 @@
 Option Explicit On
 
 Imports Cypher.UAC
+Imports Cypher.Cypher
 Imports Cypher_Module
 Imports Microsoft.Win32
 Imports System.ComponentModel
