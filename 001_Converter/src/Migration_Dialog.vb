@@ -14,19 +14,19 @@ Public Class Migration_Dialog
         Export
     End Enum
     Public Enum UtilityCate
-        TELRIVAN
+        QCS
         RCP
         PRO
     End Enum
     Public Property Utility As UtilityType = UtilityType.Import
-    Public Property Categor As UtilityCate = UtilityCate.TELRIVAN
+    Public Property Categor As UtilityCate = UtilityCate.QCS
     Public Property MinVer As String
     'Export and import variables (for code)
-    Public Property telrivan_ThumbP As String
-    Public Property telrivan_IntSTR As String
-    Public Property telrivan_ConSTR As String
-    Public Property telrivan_DenSTR As String
-    Public Property telrivan_IntCon As Boolean
+    Public Property qcs_ThumbP As String
+    Public Property qcs_IntSTR As String
+    Public Property qcs_ConSTR As String
+    Public Property qcs_DenSTR As String
+    Public Property qcs_IntCon As Boolean
     Public Property rcp_Name As String
     Public Property rcp_Serve As String
     Public Property rcp_Desc As String
@@ -168,33 +168,33 @@ Public Class Migration_Dialog
 
         'The background, decription and thumbnail change based on the category (e.g., pro Profile, Telrivan Quick Conversions, RCP Recipes)
         Select Case Categor
-            Case UtilityCate.TELRIVAN
+            Case UtilityCate.QCS
                 'Background image changes based on import or export
                 If Utility = UtilityType.Import Then
-                    Me.BackgroundImage = My.Resources.Background_Import_TELRIVAN
+                    Me.BackgroundImage = My.Resources.Background_Import_QCS
                 Else
-                    Me.BackgroundImage = My.Resources.Background_Export_TELRIVAN
+                    Me.BackgroundImage = My.Resources.Background_Export_QCS
                 End If
                 'Set the details and description of this info
                 DetailsLB.Text = "Details for " &
                                 Utility.ToString() &
                                 "ing " &
-                                telrivan_IntSTR &
+                                qcs_IntSTR &
                                 " to " &
-                                telrivan_ConSTR
+                                qcs_ConSTR
 
                 DescriptionLB.Text = "Initial Unit: " &
-                    telrivan_IntSTR &
+                    qcs_IntSTR &
                     vbNewLine &
                     "Conversion Unit: " &
-                    telrivan_ConSTR &
+                    qcs_ConSTR &
                     vbNewLine
 
                 'Density is added to description if needed
-                If telrivan_IntCon Then
+                If qcs_IntCon Then
                     DescriptionLB.Text = DescriptionLB.Text &
                     "Density Unit: " &
-                    telrivan_DenSTR &
+                    qcs_DenSTR &
                     vbNewLine
                 End If
 
@@ -206,10 +206,10 @@ Public Class Migration_Dialog
                     MinVer
 
                 'The thumbnail is shown
-                If telrivan_ThumbP IsNot Nothing Then
+                If qcs_ThumbP IsNot Nothing Then
                     Try
                         Dim stream As System.IO.MemoryStream
-                        Dim bytes As Byte() = System.Convert.FromBase64String(telrivan_ThumbP)
+                        Dim bytes As Byte() = System.Convert.FromBase64String(qcs_ThumbP)
                         ' GDI+ needs this stream to stay open for as long as the image is in use,
                         ' so it is not disposed here.
                         stream = New System.IO.MemoryStream(bytes)

@@ -10,17 +10,33 @@ Partial Public Class main
 
 	Dim QC_Last As Integer
 	Dim QC_First As Integer
+	Dim QC_Start As Integer = 1
 
 #End Region
 
 	''#QUICK_CONVERT_DETECTION
-	Protected Friend Sub Get_QCSlots_()
+	''' <summary>
+	''' Fills the five Quick Convert buttons from the saved slots: Direction 0 from the first slot, 1
+	''' one saved slot further up, 2 one further down while saved slots follow the last one shown.
+	''' </summary>
+	Protected Friend Sub Get_QCSlots(ByVal Direction As Integer)
 		On Error Resume Next
+		If Direction = 0 Then QC_Start = 1
+		If Direction = 1 Then
+			If QC_First <= 1 Then Exit Sub
+			QC_Start = QC_First
+			Do
+				QC_Start -= 1
+			Loop Until QC_Start <= 1 Or Registry.GetValue(RegSTR & "\Quick_Convert", "Con_Unit_" & QC_Start, Nothing) IsNot Nothing
+		ElseIf Direction = 2 Then
+			If QC_Last >= FindHighest(QC_SlotCUSTR, "Con_Unit_1") Then Exit Sub
+			QC_Start = QC_First + 1
+		End If
 
 		Dim AS_I As Integer
 		Dim RegQCSTR As String = (RegSTR & "\Quick_Convert")
-		Dim AS_ID As Integer = 1
-		Dim I As Integer = 1
+		Dim AS_ID As Integer = QC_Start
+		Dim I As Integer = QC_Start
 		QC_First = Nothing
 		QC_Last = Nothing
 
@@ -34,9 +50,8 @@ Partial Public Class main
 				' below looks ahead for the next complete slot, so gaps in the numbering don't
 				' leave empty buttons between filled ones.
 				If ((Registry.GetValue(RegQCSTR, "Conversion_Group_" & I, Nothing) = Nothing) Or (Registry.GetValue(RegQCSTR, "Int_Unit_" & I, Nothing) = Nothing) Or (Registry.GetValue(RegQCSTR, "Den_Unit_" & I, Nothing) = Nothing) Or (Registry.GetValue(RegQCSTR, "Con_Unit_" & I, Nothing) = Nothing) Or (Registry.GetValue(RegQCSTR, "Thumb_" & I, Nothing) Is Nothing)) Then
-					' Each slot is counted as eight registry values. The Double result of
-					' ValueCount / 8 is rounded when it is stored in the Integer.
-					AS_I = (Registry.CurrentUser.OpenSubKey(QC_SlotCUSTR, False).ValueCount / 8)
+					' The look-ahead runs to the highest slot number, past any gap a deletion left.
+					AS_I = FindHighest(QC_SlotCUSTR, "Con_Unit_1")
 					For AI2_I As Integer = I To AS_I
 						If ((Registry.GetValue(RegQCSTR, "Conversion_Group_" & AI2_I, Nothing) Is Nothing) = False) And ((Registry.GetValue(RegQCSTR, "Int_Unit_" & AI2_I, Nothing) Is Nothing) = False) And ((Registry.GetValue(RegQCSTR, "Den_Unit_" & AI2_I, Nothing) Is Nothing) = False) And ((Registry.GetValue(RegQCSTR, "Con_Unit_" & AI2_I, Nothing) Is Nothing) = False) And ((Registry.GetValue(RegQCSTR, "Thumb_" & AI2_I, Nothing) Is Nothing) = False) Then
 							' Both counters jump to the found slot, so later buttons continue

@@ -10,9 +10,6 @@ Partial Public Class main
     Protected Friend QCS_Val As Integer
     Protected Friend QCS_Ori As Integer
 
-    Protected Friend WithEvents QC_Scroll_Timer As Timer
-    Public WithEvents Print_Recipe As PrintDocument
-    Public WithEvents Print_RecipeDialog As PrintDialog
 
     Protected Friend Sub AddIngredient(Optional ByVal AddIndx As Boolean = False)
         If SPC_Cooking_Option_AddIngBTN.Text = "Add Ingredient" Then 'default path
@@ -56,7 +53,7 @@ Partial Public Class main
 
 CheckB:         If SPC_Cooking_Stage = 2 Then 'return if no more space available
                     Dim ErrorMSG As String = "The number of allowed ingredients " & ControlChars.NewLine & "has been exceeded."
-                    PresetMode_Text(ErrorMSG, , )
+                    PresetMode_Text(ErrorMSG, 2)
                     Exit Sub
                 End If
             End If
@@ -76,7 +73,7 @@ CheckA:     For I = 0 To SPC_Cooking_IngredientTXT.Items.Count - 1 'check for du
             If SPC_Cooking_IngredIndx < SPC_Cooking_IngredQuan.Count Then
                 ' Quantities are stored per serving: 500 entered for 4 servings stores 125, and
                 ' Get_IngredientLST multiplies it back by the serving count.
-                SPC_Cooking_IngredQuan(SPC_Cooking_IngredIndx) = Convert.ToDouble(SPC_Cooking_InitialVal.Value / SPC_Cooking_Recipe_ServeINT)
+                SPC_Cooking_IngredQuan(SPC_Cooking_IngredIndx) = System.Convert.ToDouble(SPC_Cooking_InitialVal.Value / SPC_Cooking_Recipe_ServeINT)
                 SPC_Cooking_IngredUnit(SPC_Cooking_IngredIndx) = Int_Unit
                 SPC_Cooking_IngredName(SPC_Cooking_IngredIndx) = SPC_Cooking_IngredientTXT.Text
 
@@ -124,7 +121,7 @@ CheckA:     For I = 0 To SPC_Cooking_IngredientTXT.Items.Count - 1 'check for du
                         End If
                     End If
                     SPC_Cooking_IngredName(currentINDX) = SPC_Cooking_IngredientTXT.Text
-                    SPC_Cooking_IngredQuan(currentINDX) = Convert.ToDouble(SPC_Cooking_InitialVal.Value)
+                    SPC_Cooking_IngredQuan(currentINDX) = System.Convert.ToDouble(SPC_Cooking_InitialVal.Value)
                     SPC_Cooking_IngredUnit(currentINDX) = Int_Unit
                     ' Item 0 is the "Ingredient Name" placeholder, so the entry for slot
                     ' currentINDX sits one position further on.
@@ -285,7 +282,6 @@ CheckA:     For I = 0 To SPC_Cooking_IngredientTXT.Items.Count - 1 'check for du
     End Sub
 
 
-    Private Delegate Sub Pelronor_Online(sender As Object, e As EventArgs)
     Protected Friend Sub ConfigUtilityMI_Click(sender As Object, e As EventArgs)
         Dim Executor = Reflection.Assembly.LoadFrom(CoreSTR & "\Launcher.exe")
         Dim LauncherMain = Executor.GetType("Launcher.main")

@@ -134,7 +134,7 @@ Partial Public Class main
                             xElm_QCS.Add(valV)
 
                         Case "Thumb_" & QCS_Id(i)
-                            Spec(7) = Convert.ToBase64String(Registry.GetValue(My.Forms.main.QC_SlotSTR, valK, Nothing))
+                            Spec(7) = System.Convert.ToBase64String(Registry.GetValue(My.Forms.main.QC_SlotSTR, valK, Nothing))
                             xElm_2 = New XElement(xThumb)
                             xElm_2.Add(Spec(7))
                             valV = xElm_2

@@ -4,8 +4,6 @@ Imports System.IO
 Partial Public Class main
     Inherits System.Windows.Forms.Form
 #Region "Global"
-    Const EPF_EncryptPASS_1000 = "YOUR_EPF_PASSWORD" 'Used to encrypt individual EPF files (QCS, RCP, PRO setups)
-    Const EPF_EncryptSALT_1000 = "YOUR_EPF_SALT_16"      '^
 #End Region
 #Region "Import / Export"
 
@@ -239,7 +237,7 @@ EndSub:
             Registry.SetValue(UC_QCSKey, "Int_Unit_" & iRCP, Import_Details(4), RegistryValueKind.String)
             Registry.SetValue(UC_QCSKey, "Int_UnitSTR_" & iRCP, Import_Details(5), RegistryValueKind.String)
             Registry.SetValue(UC_QCSKey, "Intr_Convert_" & iRCP, Import_Details(6), RegistryValueKind.DWord)
-            Registry.SetValue(UC_QCSKey, "Thumb_" & iRCP, Convert.FromBase64String(Import_Details(7)), RegistryValueKind.Binary)
+            Registry.SetValue(UC_QCSKey, "Thumb_" & iRCP, System.Convert.FromBase64String(Import_Details(7)), RegistryValueKind.Binary)
             Get_QCSlots(0)
         Catch ex As Exception
 

@@ -10,13 +10,13 @@ Partial Public Class main
     ''' Full-hive form, for Registry.GetValue/SetValue. Config_CUSTR and QC_SlotCUSTR below are the
     ''' relative forms, for use under Registry.CurrentUser.
     ''' </summary>
-    Dim RegSTR As String = "HKEY_CURRENT_USER\Software\Pelronor\Unit Converter"
+    Friend RegSTR As String = "HKEY_CURRENT_USER\Software\Pelronor\Unit Converter"
     ''' <summary>
     ''' Registry.GetValue falls back to the default only when the key exists but the value is
     ''' missing. If the HKLM Pelronor key itself is absent, it returns Nothing. These initializers
     ''' run before the constructor body.
     ''' </summary>
-    Dim CoreSTR As String = Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Pelronor", "CoreSTR", "C:\Program Files\Pelronor\Launcher\")
+    Friend CoreSTR As String = Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Pelronor", "CoreSTR", "C:\Program Files\Pelronor\Launcher\")
     Dim InstallSTR As String = Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Pelronor", "InstallSTR", "C:\Program Files\Pelronor\")
     Dim Config_CUSTR As String = "Software\Pelronor\Unit Converter\Config"
     Dim QC_SlotCUSTR As String = "Software\Pelronor\Unit Converter\Quick_Convert"
@@ -25,16 +25,16 @@ Partial Public Class main
 #End Region
 
 #Region "Declarations and initial values"
-    Private Int_Unit As String = Nothing, Int_Val As String = Nothing
+    Friend Int_Unit As String = Nothing
     Private WithEvents Selection_Stage As New Label
     Private WithEvents InitialVal As New NumericUpDown
     Private WithEvents InitialUnit As New Label
-    Private Con_Unit As String = Nothing, Con_Val As String = Nothing
+    Friend Con_Unit As String = Nothing
     Private WithEvents ConversionVal As New Label
     Private WithEvents ConversionUnit As New Label
-    Private Bas_Unit As String = Nothing
+    Friend Bas_Unit As String = Nothing
     Private Caller_Val As Integer = 1
-    Private Den_Val As Double = 0.0, Den_Unit As String = Nothing
+    Private Den_Val As Double = 0.0
     Private Den_Bas As Double = 0.0
     Private DP_Int As Integer = 0 ' backspace key viewer on textbox
     Private DS_Boo As Boolean = False
@@ -125,6 +125,11 @@ Partial Public Class main
 #End Region
 
 #Region "Conversion Unit"
+    ''' <summary>
+    ''' Keyed "base-unit". The value is how many base units make one of that unit, so "mm-ft" =
+    ''' 304.8 means 1 ft = 304.8 mm. The ratio of two entries with the same base relates those
+    ''' units: 304.8 / 10 ("mm-cm") = 30.48 cm per ft.
+    ''' </summary>
     Dim UC20CA As New Dictionary(Of String, Double)
 #End Region
 
@@ -163,9 +168,9 @@ Partial Public Class main
     ''' These timers are not declared WithEvents, so their handlers must be attached with
     ''' AddHandler. Both start disabled.
     ''' </summary>
-    Dim QC_Scroll_Timer As New Timer With {.Interval = 1000}
+    Protected Friend WithEvents QC_Scroll_Timer As New Timer With {.Interval = 1000}
     Dim QC_Arr_Up, QC_Arr_Dwn As New QC_ArrBTN
-    Dim Nav_Timer As New Timer With {.Interval = 150}
+    Protected Friend WithEvents Nav_Timer As New Timer With {.Interval = 150}
     Dim Nav_Dir As Integer = 0
     Dim currentINDX As Integer = 0
     Dim WithEvents QC_Slot01, QC_Slot02, QC_Slot03, QC_Slot04, QC_Slot05 As New Web_Label
@@ -173,11 +178,11 @@ Partial Public Class main
 #End Region
 
 #Region "Printing"
-    Dim Print_Recipe As New PrintDocument
+    Public WithEvents Print_Recipe As New PrintDocument
     ''' <summary>
     ''' UseEXDialog is needed for the print dialog to appear on 64-bit Windows.
     ''' </summary>
-    Dim Print_RecipeDialog As New PrintDialog() With {
+    Public WithEvents Print_RecipeDialog As New PrintDialog() With {
             .UseEXDialog = True,
             .Document = Print_Recipe
         }

@@ -8,12 +8,6 @@ Partial Public Class main
 #End Region
 #Region "Conversion Result"
 #Region "Unit Conversions / Conversion Factors"
-    ''' <summary>
-    ''' Keyed "base-unit". The value is how many base units make one of that unit, so "mm-ft" =
-    ''' 304.8 means 1 ft = 304.8 mm. The ratio of two entries with the same base relates those
-    ''' units: 304.8 / 10 ("mm-cm") = 30.48 cm per ft.
-    ''' </summary>
-    Protected Friend WithEvents UC20CA As Dictionary(Of String, Double)
 
     ''' <summary>
     ''' Rebuilds Conversion_Menu for one group and sets Bas_Unit, Int_Unit and Con_Unit. UC20CA must

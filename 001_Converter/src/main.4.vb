@@ -3,17 +3,7 @@ Imports System.Reflection
 Imports UC20_Module
 Partial Public Class main
     Inherits Form
-    Protected Friend CG_Length As Web_Label
-    Protected Friend CG_Mass As Web_Label
-    Protected Friend CG_Temperature As Web_Label
-    Protected Friend CG_Volume As Web_Label
-    Protected Friend QC_Slot02 As Web_Label
-    Protected Friend QC_Slot03 As Web_Label
-    Protected Friend QC_Slot04 As Web_Label
-    Protected Friend QC_Slot05 As Web_Label
     'Panel   Control   Controls
-    Protected Friend SPC_Currency As Web_Label
-    Protected Friend SPC_BMI As Web_Label
 
 
     'Label   Controls

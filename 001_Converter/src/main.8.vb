@@ -9,7 +9,6 @@ Imports System.Security.Cryptography
 Partial Public Class main
     Inherits System.Windows.Forms.Form
 
-    Protected Friend WithEvents Nav_Timer As System.Windows.Forms.Timer
 
     Public Sub Conversion_Menu_Appear(ByVal sender As Object, ByVal e As EventArgs) Handles Conversion_Menu.Popup
         ' Any failing statement below is skipped rather than raised, so a missing menu item or an
