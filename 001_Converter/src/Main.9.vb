@@ -23,6 +23,13 @@ Partial Public Class main
         'Checks which button was clicked and opens the appropriate menu.
 
         If e.Button = MouseButtons.Left Then
+            ' What a number box shows counts before any button reads it: under Mono a box can miss
+            ' the first change typed after a refresh and keep its old Value.
+            For Each Numeric As NumericUpDown In Controls.OfType(Of NumericUpDown)()
+                If IsNumeric(Numeric.Text) AndAlso CDec(Numeric.Text) <> Numeric.Value Then
+                    Numeric.Value = Math.Max(Numeric.Minimum, Math.Min(Numeric.Maximum, CDec(Numeric.Text)))
+                End If
+            Next
 
             ' Left-clicks on the scroll arrows end here and never reach the branches below.
             If sender Is Me.QC_Arr_Up = True Or sender Is Me.QC_Arr_Dwn = True Then

@@ -31,3 +31,31 @@ Public Module Window
         Return Form.Controls.Find(Name, True)(0)
     End Function
 End Module
+
+''' <summary>What a user does on the window: type into a number box, pick from the unit menu.</summary>
+Public Module User
+    ''' <summary>Types Text into a number box's own text box, as the keyboard does.</summary>
+    Public Sub Type(ByVal Box As NumericUpDown, ByVal Text As String)
+        Box.Focus()
+        Box.Controls.OfType(Of TextBox).Single().Text = Text
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' Clicks a unit label, which pops Conversion_Menu up at it and waits in the menu, then
+    ''' closes the menu by a click beside it (xdotool) and picks the item of that unit.
+    ''' </summary>
+    Public Sub PickUnit(ByVal Form As Converter.main, ByVal UnitLabel As String, ByVal Unit As String)
+        Dim Closer As New Threading.Thread(Sub()
+                                               Threading.Thread.Sleep(400)
+                                               Process.Start("xdotool", "mousemove 0 0 click 1").WaitForExit()
+                                           End Sub)
+        Closer.Start()
+        Window.Click(Form, Window.Find(Form, UnitLabel))
+        Closer.Join()
+        Dim Item As MenuItem = Form.Conversion_Menu.MenuItems(Unit & "_menuitem")
+        Assert.True(Item.Enabled, Unit)
+        Item.PerformClick()
+        Application.DoEvents()
+    End Sub
+End Module
