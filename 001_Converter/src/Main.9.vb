@@ -56,13 +56,12 @@ LeftClick:
                 If sender.Tag = "Selection" And Not GlobalToolTip.GetToolTip(sender) = "Empty Quick-Convert Slot" Then
                     sender.Image = My.Resources.Button_Hover 'Changes the button image to look hovered.
                     If sender.Name.ToString.StartsWith("QC_") Then
-                        ' A slot's registry value names use the characters from index 8 of its
-                        ' control name. A QC_ name shorter than 8 characters throws here. If the
-                        ' Quick_Convert key is missing, GetValue returns Nothing instead of these
-                        ' defaults.
-                        UC20CA_Initiate(Registry.GetValue(RegSTR & "\Quick_Convert", "Conversion_Group_" & sender.Name.ToString.Substring(8), "Mass"))
-                        Int_Unit = Registry.GetValue(RegSTR & "\Quick_Convert", "IntVal_" & sender.Name.ToString.Substring(8), "mg")
-                        Con_Unit = Registry.GetValue(RegSTR & "\Quick_Convert", "ConVal_" & sender.Name.ToString.Substring(8), Nothing)
+                        ' A slot's registry value names end with the slot number that Get_QCSlots
+                        ' put in the Tag of the button's thumbnail. If the Quick_Convert key is
+                        ' missing, GetValue returns Nothing instead of these defaults.
+                        UC20CA_Initiate(Registry.GetValue(RegSTR & "\Quick_Convert", "Conversion_Group_" & sender.BackgroundImage.Tag, "Mass"))
+                        Int_Unit = Registry.GetValue(RegSTR & "\Quick_Convert", "Int_Unit_" & sender.BackgroundImage.Tag, "mg")
+                        Con_Unit = Registry.GetValue(RegSTR & "\Quick_Convert", "Con_Unit_" & sender.BackgroundImage.Tag, Nothing)
                         Initiate_Conversion(sender, e)
                     Else
                         If sender.Name = "SPC_Cooking" Then

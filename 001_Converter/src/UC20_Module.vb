@@ -165,9 +165,9 @@ Oops:   Return DirectCast(My.Resources.ResourceManager.GetObject("cu_" & main.Ba
     Public Function GetQCUnit(ByVal sender As Object, ByVal e As System.EventArgs, Optional ConUnit As Boolean = False) As Image
         On Error GoTo Oops
         Dim QC_Reg As String = main.RegSTR & "\Quick_Convert"
-        ' Drops the first eight characters of the name. An eight-character name gives an empty
-        ' suffix, and a shorter one throws into Oops.
-        Dim Unit_Name As String = sender.name.ToString.Substring(8)
+        ' The slot number that Get_QCSlots put in the Tag of the button's thumbnail; a button
+        ' without one throws into Oops.
+        Dim Unit_Name As String = sender.BackgroundImage.Tag.ToString
 
         Dim Unit_Tag As String = Nothing
         If Not ConUnit Then

@@ -283,7 +283,7 @@ TopDownSlotOP:
 		Dim QC_ As Integer
 		Dim Reg As String = RegSTR & "\Quick_Convert"
 		Dim SlotCount As Integer = 1
-		Dim SlotCountCache As Integer = (Registry.CurrentUser.OpenSubKey("Software\Pelronor\Unit Converter\Quick_Convert", False).ValueCount / 8)
+		Dim SlotCountCache As Integer = FindHighest(QC_SlotCUSTR, "Con_Unit_1")
 
 		' An empty density unit becomes "g" so it can match slots that were stored with "g".
 		If Den_Unit = Nothing Then

@@ -27,6 +27,12 @@ Public Module Window
         Application.DoEvents()
     End Sub
 
+    '''<summary>The tooltip the window shows for a control.</summary>
+    Public Function Tip(ByVal Form As Converter.main, ByVal Target As Control) As String
+        Dim Tips = GetType(Converter.main).GetProperty("GlobalToolTip", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Return DirectCast(Tips.GetValue(Form), ToolTip).GetToolTip(Target)
+    End Function
+
     Public Function Find(ByVal Form As Converter.main, ByVal Name As String) As Control
         Return Form.Controls.Find(Name, True)(0)
     End Function
@@ -58,4 +64,37 @@ Public Module User
         Item.PerformClick()
         Application.DoEvents()
     End Sub
+End Module
+
+''' <summary>Answers the modal dialog that the next step opens.</summary>
+Public Module Dialogs
+    ''' <summary>
+    ''' Clicks the named button (OK_Button, Cancel_Button) of the next window that opens over the
+    ''' main window, from inside its modal loop; the text it showed is kept in Shown.
+    ''' </summary>
+    Public Sub Answer(ByVal Form As Converter.main, ByVal Button As String)
+        Dim Helper As New Threading.Thread(
+            Sub()
+                For Try_ As Integer = 1 To 100
+                    Threading.Thread.Sleep(100)
+                    Dim Done As Boolean = Form.Invoke(Function() Press(Button))
+                    If Done Then Exit Sub
+                Next
+            End Sub)
+        Helper.IsBackground = True
+        Helper.Start()
+    End Sub
+
+    Public Shown As String
+
+    Private Function Press(ByVal Button As String) As Boolean
+        For Each Open As Form In Application.OpenForms
+            If Open.Visible AndAlso Open.Modal AndAlso Open.Controls.Find(Button, True).Length > 0 Then
+                Shown = String.Join(" | ", Open.Controls.OfType(Of Control).Select(Function(C) C.Text))
+                DirectCast(Open.Controls.Find(Button, True)(0), Button).PerformClick()
+                Return True
+            End If
+        Next
+        Return False
+    End Function
 End Module
