@@ -399,6 +399,9 @@ LeftClick:
                                         ' because item 0 comes before the first ingredient. That
                                         ' is why RemoveAt uses currentINDX + 1 and the selection
                                         ' goes back to item 0.
+                                        ' Mono reads the old selection on the next change of it, so the
+                                        ' selection leaves the entry before the entry goes.
+                                        .SelectedIndex = 0
                                         .Items.RemoveAt(currentINDX + 1)
                                         'Below removes all null entries between the deleted item and the last in the array and moves the items down so the array is in order.
                                         Dim c As Integer = currentINDX
@@ -506,14 +509,14 @@ NextItem:
                                     Else
                                         Dim file_RCP As String = Me.SPC_Cooking_IngredLST.Text & vbNewLine
                                         If SPC_Cooking_Recipe_Desc.ToLower = "enter recipe description" Or SPC_Cooking_Recipe_Desc = Nothing Then
-                                            ' The description is inserted at the recipe name's
-                                            ' length plus 3; for example, a 4-character name puts
-                                            ' it at index 7. This relies on the list text starting
-                                            ' with the name followed by three more characters.
-                                            ' Count on a string gives its character count.
-                                            file_RCP = file_RCP.Insert(SPC_Cooking_Recipe_NameSTR.Count + 3, "No description..." & vbNewLine & vbNewLine)
+                                            ' The description goes after the recipe name and the
+                                            ' blank line below it, two line breaks of two
+                                            ' characters; for example, a 4-character name puts it
+                                            ' at index 8. Count on a string gives its character
+                                            ' count.
+                                            file_RCP = file_RCP.Insert(SPC_Cooking_Recipe_NameSTR.Count + 4, "No description..." & vbNewLine & vbNewLine)
                                         Else
-                                            file_RCP = file_RCP.Insert(SPC_Cooking_Recipe_NameSTR.Count + 3, SPC_Cooking_Recipe_Desc & vbNewLine & vbNewLine)
+                                            file_RCP = file_RCP.Insert(SPC_Cooking_Recipe_NameSTR.Count + 4, SPC_Cooking_Recipe_Desc & vbNewLine & vbNewLine)
                                         End If
                                         file_RCP &= "Serves: " & SPC_Cooking_Recipe_ServeINT
                                         ' Passing False overwrites any existing file instead of

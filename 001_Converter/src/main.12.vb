@@ -121,7 +121,7 @@ CheckA:     For I = 0 To SPC_Cooking_IngredientTXT.Items.Count - 1 'check for du
                         End If
                     End If
                     SPC_Cooking_IngredName(currentINDX) = SPC_Cooking_IngredientTXT.Text
-                    SPC_Cooking_IngredQuan(currentINDX) = System.Convert.ToDouble(SPC_Cooking_InitialVal.Value)
+                    SPC_Cooking_IngredQuan(currentINDX) = System.Convert.ToDouble(SPC_Cooking_InitialVal.Value / SPC_Cooking_Recipe_ServeINT)
                     SPC_Cooking_IngredUnit(currentINDX) = Int_Unit
                     ' Item 0 is the "Ingredient Name" placeholder, so the entry for slot
                     ' currentINDX sits one position further on.
@@ -182,8 +182,8 @@ CheckA:     For I = 0 To SPC_Cooking_IngredientTXT.Items.Count - 1 'check for du
         Static CurrentChar As Integer  'Current character to start printing from..
         Dim RecipeTXT As String = SPC_Cooking_IngredLST.Text & ControlChars.NewLine
         If SPC_Cooking_Recipe_Desc.ToLower = "enter recipe description" Or SPC_Cooking_Recipe_Desc = Nothing Then
-            RecipeTXT = RecipeTXT.Insert((SPC_Cooking_Recipe_NameSTR.Count + 3), "No description..." & ControlChars.NewLine & ControlChars.NewLine)
-        Else : RecipeTXT = RecipeTXT.Insert((SPC_Cooking_Recipe_NameSTR.Count + 3), SPC_Cooking_Recipe_Desc & ControlChars.NewLine & ControlChars.NewLine)
+            RecipeTXT = RecipeTXT.Insert((SPC_Cooking_Recipe_NameSTR.Count + 4), "No description..." & ControlChars.NewLine & ControlChars.NewLine)
+        Else : RecipeTXT = RecipeTXT.Insert((SPC_Cooking_Recipe_NameSTR.Count + 4), SPC_Cooking_Recipe_Desc & ControlChars.NewLine & ControlChars.NewLine)
         End If
         RecipeTXT += "Serves: " & SPC_Cooking_Recipe_ServeINT
 
@@ -245,6 +245,8 @@ CheckA:     For I = 0 To SPC_Cooking_IngredientTXT.Items.Count - 1 'check for du
         Int_Val = Nothing : Int_Unit = Nothing
         With SPC_Cooking_IngredientTXT
             .Text = "Ingredient Name"
+            ' Mono keeps the old selection through Clear, so it is dropped first.
+            .SelectedIndex = -1
             .Items.Clear()
             ' Keeps the placeholder as item 0, which the item offset in the edit path depends on.
             .Items.Add("Ingredient Name")

@@ -72,12 +72,12 @@ Public Module Dialogs
     ''' Clicks the named button (OK_Button, Cancel_Button) of the next window that opens over the
     ''' main window, from inside its modal loop; the text it showed is kept in Shown.
     ''' </summary>
-    Public Sub Answer(ByVal Form As Converter.main, ByVal Button As String)
+    Public Sub Answer(ByVal Form As Converter.main, ByVal Button As String, Optional ByVal FileName As String = Nothing)
         Dim Helper As New Threading.Thread(
             Sub()
                 For Try_ As Integer = 1 To 100
                     Threading.Thread.Sleep(100)
-                    Dim Done As Boolean = Form.Invoke(Function() Press(Button))
+                    Dim Done As Boolean = Form.Invoke(Function() Press(Button, FileName))
                     If Done Then Exit Sub
                 Next
             End Sub)
@@ -87,14 +87,21 @@ Public Module Dialogs
 
     Public Shown As String
 
-    Private Function Press(ByVal Button As String) As Boolean
+    ''' <summary>Finds the button by name or text; a file dialog gets FileName typed first.</summary>
+    Private Function Press(ByVal Button As String, ByVal FileName As String) As Boolean
         For Each Open As Form In Application.OpenForms
-            If Open.Visible AndAlso Open.Modal AndAlso Open.Controls.Find(Button, True).Length > 0 Then
-                Shown = String.Join(" | ", Open.Controls.OfType(Of Control).Select(Function(C) C.Text))
-                DirectCast(Open.Controls.Find(Button, True)(0), Button).PerformClick()
-                Return True
-            End If
+            If Not Open.Visible OrElse Not Open.Modal Then Continue For
+            Dim Found = All(Open).OfType(Of Button).FirstOrDefault(Function(B) B.Name = Button OrElse B.Text.Replace("&", "") = Button)
+            If Found Is Nothing Then Continue For
+            Shown = String.Join(" | ", Open.Controls.OfType(Of Control).Select(Function(C) C.Text))
+            If FileName IsNot Nothing Then All(Open).OfType(Of ComboBox).First(Function(C) C.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
+            Found.PerformClick()
+            Return True
         Next
         Return False
+    End Function
+
+    Private Function All(ByVal Parent As Control) As IEnumerable(Of Control)
+        Return Parent.Controls.Cast(Of Control).SelectMany(Function(C) {C}.Concat(All(C)))
     End Function
 End Module
