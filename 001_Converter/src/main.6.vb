@@ -331,6 +331,8 @@ Partial Public Class main
                     .Visible = False
                     ' Removing before adding keeps exactly one "Ingredient Name" item.
                     ' SelectedIndex 0 selects it only while it is the first item.
+                    ' Mono keeps the old selection through a removal, so it is dropped first.
+                    .SelectedIndex = -1
                     If .Items.Contains("Ingredient Name") = True Then .Items.Remove("Ingredient Name")
                     .Items.Add("Ingredient Name")
                     .SelectedIndex = 0

@@ -11,11 +11,7 @@ Public Class ConversionTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Using Key = Registry.CurrentUser.OpenSubKey("Software\Pelronor\Unit Converter", True)
-            For Each Name In {"Area_Int", "DP", "DS", "IN"}
-                Key.DeleteValue(Name, False)
-            Next
-        End Using
+        Window.ClearSettings()
         Form.Initiate_Selection()
     End Sub
 
@@ -130,6 +126,7 @@ Public Class ConversionTests
     <Fact>
     Public Sub BMI_With_A_Value_At_Its_Minimum_Is_An_Error()
         Window.Click(Form, Window.Find(Form, "SPC_BMI"))
+        Window.Click(Form, Window.Find(Form, "SPC_BMI_Option_ResetBTN"))
         User.Type(Window.Find(Form, "SPC_BMI_InitialVal"), "70")
         Window.Click(Form, Window.Find(Form, "SPC_BMI_ConvertBTN"))
         Assert.Equal("Unexpected Error", Window.Find(Form, "SPC_BMI_ConversionVal").Text)

@@ -124,7 +124,7 @@ Public Class CookingTests
             Window.Click(Form, Window.Find(Form, "SPC_Cooking_NextStageBTN"))
             Assert.Contains("1500.00g Flour", List.Text)
         Finally
-            Registry.CurrentUser.OpenSubKey("Software\Pelronor\Unit Converter", True).DeleteValue("DS")
+            Window.ClearSettings()
         End Try
     End Sub
 

@@ -27,6 +27,15 @@ Public Module Window
         Application.DoEvents()
     End Sub
 
+    '''<summary>Drops every setting the program or a test wrote, keeping the key and its subkeys.</summary>
+    Public Sub ClearSettings()
+        Using Key = Registry.CurrentUser.CreateSubKey("Software\Pelronor\Unit Converter")
+            For Each Name In Key.GetValueNames
+                Key.DeleteValue(Name)
+            Next
+        End Using
+    End Sub
+
     '''<summary>The tooltip the window shows for a control.</summary>
     Public Function Tip(ByVal Form As Converter.main, ByVal Target As Control) As String
         Dim Tips = GetType(Converter.main).GetProperty("GlobalToolTip", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
@@ -95,7 +104,10 @@ Public Module Dialogs
             If Found Is Nothing Then Continue For
             Shown = String.Join(" | ", Open.Controls.OfType(Of Control).Select(Function(C) C.Text))
             If FileName IsNot Nothing Then All(Open).OfType(Of ComboBox).First(Function(C) C.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
-            Found.PerformClick()
+            ' Some windows answer the button's MouseClick, others its Click.
+            Dim MouseClick = GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            MouseClick.Invoke(Found, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+            If Open.Visible Then Found.PerformClick()
             Return True
         Next
         Return False

@@ -17,8 +17,11 @@ Partial Friend Class MyApplication
 		End
 	End Sub
 
-	Protected Friend Sub UC_SNI() Handles Me.StartupNextInstance
-		UC_Startup()
+	''' <summary>A second start hands its own arguments to this instance, which opens its file.</summary>
+	Protected Friend Sub UC_SNI(ByVal sender As Object, ByVal e As ApplicationServices.StartupNextInstanceEventArgs) Handles Me.StartupNextInstance
+		If e.CommandLine.Count > 0 AndAlso e.CommandLine(0).EndsWith(".epf") AndAlso FileIO.FileSystem.FileExists(e.CommandLine(0)) Then
+			My.Forms.main.Read_EPF(e.CommandLine(0), "")
+		End If
 	End Sub
 
 End Class
