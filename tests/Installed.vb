@@ -17,6 +17,10 @@ Public Module Installed
         Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Pelronor", "CoreSTR", Core)
         Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Pelronor", "InstallSTR", Core)
         Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Pelronor\Launcher", "Unit Converter", Core & "Converter.exe")
+        ' Mono writes a registry change to disk a few seconds later; the programs that the tests start
+        ' read it from there.
+        Registry.LocalMachine.OpenSubKey("SOFTWARE\Pelronor\Launcher").Flush()
+        Registry.LocalMachine.OpenSubKey("SOFTWARE\Pelronor").Flush()
         Return Core
     End Function
 

@@ -118,6 +118,17 @@ Public Class EpfTests
         Window.Click(Form, Window.Find(Form, "SPC_Cooking_NextStageBTN"))
         Window.Click(Form, Window.Find(Form, "SPC_Cooking_NextStageBTN"))
         Assert.Equal("Soup" & vbCrLf & vbCrLf & "800.00g Water" & vbCrLf, Window.Find(Form, "SPC_Cooking_IngredLST_Panel").Controls(0).Text)
+        ' The Migration dialog's Print button prints the recipe instead.
+        Dim Pages As New Printing.PreviewPrintController
+        Form.Print_Recipe.PrintController = Pages
+        Dialogs.Answer(Form, "Print")
+        Dim PrintOK As New Threading.Thread(Sub()
+                                                Threading.Thread.Sleep(1500)
+                                                Dialogs.Answer(Form, "OK")
+                                            End Sub)
+        PrintOK.Start()
+        Form.Read_EPF(File)
+        Assert.Single(Pages.GetPreviewPageInfo())
     End Sub
 
     Private Function Profile(ByVal App As String, ByVal MinVer As String) As String
