@@ -96,6 +96,24 @@ Public Module Dialogs
 
     Public Shown As String
 
+    ''' <summary>Closes the next window titled Title that opens, from inside its modal loop.</summary>
+    Public Sub CloseWindow(ByVal Form As Converter.main, ByVal Title As String)
+        Dim Helper As New Threading.Thread(
+            Sub()
+                For Try_ As Integer = 1 To 100
+                    Threading.Thread.Sleep(100)
+                    Dim Done As Boolean = Form.Invoke(Function()
+                                                          Dim Found = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(F) F.Visible AndAlso F.Text = Title)
+                                                          If Found IsNot Nothing Then Found.Close()
+                                                          Return Found IsNot Nothing
+                                                      End Function)
+                    If Done Then Exit Sub
+                Next
+            End Sub)
+        Helper.IsBackground = True
+        Helper.Start()
+    End Sub
+
     ''' <summary>Finds the button by name or text; a file dialog gets FileName typed first.</summary>
     Private Function Press(ByVal Button As String, ByVal FileName As String) As Boolean
         For Each Open As Form In Application.OpenForms
