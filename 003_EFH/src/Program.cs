@@ -37,7 +37,7 @@ namespace EFH
 
         static string CypherSTR = Convert.ToString(Registry.GetValue(@"HKEY_LOCAL_MACHINE\SOFTWARE\Pelronor", "CoreSTR", null)) + @"\Cypher.dll";
 
-        static string EHF_Loc = CoreSTR + @"\EHF\";
+        static string EHF_Loc = Path.Combine(CoreSTR, "EHF") + Path.DirectorySeparatorChar;
         static string EHF_URL = null;
 
 
@@ -100,7 +100,7 @@ namespace EFH
 
 
 
-                if (args.Length == 2)
+                if (args.Length >= 2 && args[1].EndsWith(@"/encrypt"))
                 {
 
 
@@ -113,7 +113,7 @@ namespace EFH
                         DateSTR = DateSTR.Replace(":", "");
                         DateSTR = DateSTR.Replace(" ", "");
 
-                        DateSTR = CmdArg.Substring(0, 3) + DateSTR + "_" + CmdArg.Remove(0, 3);
+                        DateSTR = Path.Combine(Path.GetDirectoryName(Path.GetFullPath(CmdArg)), DateSTR + "_" + Path.GetFileName(CmdArg));
                         File.Copy(CmdArg, DateSTR);
 
                         if (CmdArg.EndsWith(".epf") == true)
@@ -419,7 +419,7 @@ namespace EFH
         static String EF_Encrypt_1000(String PlainText, String Password, String Salt, int KeySizeINT = 128)
         {
 
-            Assembly assemb = Assembly.LoadFrom(@"C:\Program Files\Pelronor\Launcher\Cypher.dll");
+            Assembly assemb = Assembly.LoadFrom(CypherSTR);
             Type type = assemb.GetType("Cypher.Pelronor.Functions.Encryption");
             object obj;
 
@@ -434,7 +434,7 @@ namespace EFH
         static String EF_Decrypt_1000(String PlainText, String Password, String Salt, int KeySizeINT = 128)
         {
 
-            Assembly assemb = Assembly.LoadFrom(@"C:\Program Files\Pelronor\Launcher\Cypher.dll");
+            Assembly assemb = Assembly.LoadFrom(CypherSTR);
             Type type = assemb.GetType("Cypher.Pelronor.Functions.Encryption");
             object obj;
 
