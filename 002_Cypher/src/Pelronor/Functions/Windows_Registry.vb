@@ -8,7 +8,8 @@ Public Class Windows_Registry
         Dim SubKeyNames() As String = Registry.CurrentUser.OpenSubKey(Loc).GetSubKeyNames()
 
         For Each SubKeyName2 In SubKeyNames
-            If SubKeyName2 = SubKeyName Then
+            ' Key names are compared as the registry compares them, without regard to case.
+            If String.Equals(SubKeyName2, SubKeyName, StringComparison.OrdinalIgnoreCase) Then
                 KeyExists = True
             End If
         Next
