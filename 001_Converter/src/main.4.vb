@@ -78,9 +78,9 @@ Partial Public Class main
 #End Region
 #Region " Button_Pelronor "
             With Pelronor_BTN
-                ' Anchoring bottom and right keeps the button's distance from the form's
-                ' lower-right corner when the form is resized.
-                .Anchor = AnchorStyles.Bottom Or AnchorStyles.Right
+                ' GlobalTimer_Elapsed places the button at the end of each resize, so it keeps
+                ' the default anchor: under Mono a bottom anchor moves it again, off the form.
+                .Anchor = AnchorStyles.Top Or AnchorStyles.Left
                 .AutoSize = False
                 .BackColor = Color.WhiteSmoke
                 .BackgroundImage = My.Resources.Button_Pelronor

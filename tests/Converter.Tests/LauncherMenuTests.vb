@@ -27,13 +27,19 @@ Public Class LauncherMenuTests
 
     <Fact>
     Public Sub Pelronor_Button_Opens_The_Launcher_Menu()
+        Window.Pump(1500)
+        Dim Button = Window.Find(Form, "Pelronor_BTN")
+        Assert.True(Form.ClientRectangle.Contains(Button.Location), Button.Bounds.ToString)
+        Dim Popped = 0
+        AddHandler Form.Launcher_Menu.Popup, Sub() Popped += 1
         Dim Closer As New Threading.Thread(Sub()
                                                Threading.Thread.Sleep(400)
                                                Process.Start("xdotool", "mousemove 0 0 click 1").WaitForExit()
                                            End Sub)
         Closer.Start()
-        Window.Click(Form, Window.Find(Form, "Pelronor_BTN"))
+        Window.Click(Form, Button)
         Closer.Join()
+        Assert.Equal(1, Popped)
         Assert.Equal({"Launcher", "-", "Help Centre", "Configuration Utility", "-", "Visit Pelronor Online", " Facebook", " Twitter", " The Evrnetwork", " Official Unit Converter"},
                      Form.Launcher_Menu.MenuItems.Cast(Of MenuItem).Select(Function(M) M.Text))
     End Sub

@@ -22,12 +22,18 @@ Public Class StartWithFileTests
     ''' </summary>
     Private Shared Function SavedDP() As String
         Threading.Thread.Sleep(5000)
-        Dim Values = IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), ".mono/registry/CurrentUser/software/pelronor/unit converter/values.xml")
+        Dim Values = IO.Path.Combine(Home, ".mono/registry/CurrentUser/software/pelronor/unit converter/values.xml")
         Return XDocument.Load(Values).Root.Elements("value").Single(Function(V) V.@name = "DP").Value
     End Function
 
+    ''' <summary>The started program's own home, so that its settings are its own.</summary>
+    Private Shared ReadOnly Home As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
+
     Private Shared Function Start(ByVal File As String) As Process
-        Return Process.Start(New ProcessStartInfo("mono", """" & Installed.CoreSTR & "Converter.exe"" """ & File & """") With {.UseShellExecute = False, .WorkingDirectory = Installed.CoreSTR})
+        Window.NoStalePipe()
+        Dim Info As New ProcessStartInfo("mono", """" & Installed.CoreSTR & "Converter.exe"" """ & File & """") With {.UseShellExecute = False, .WorkingDirectory = Installed.CoreSTR}
+        Info.EnvironmentVariables("HOME") = Home
+        Return Process.Start(Info)
     End Function
 
     Private Shared Function Xdotool(ByVal Args As String) As String
@@ -46,6 +52,7 @@ Public Class StartWithFileTests
             Threading.Thread.Sleep(500)
         Next
         Assert.NotEqual("", Dialog)
+        Xdotool("windowraise " & Dialog.Split(ControlChars.Lf)(0))
         Dim Where = Xdotool("getwindowgeometry --shell " & Dialog.Split(ControlChars.Lf)(0)).Split(ControlChars.Lf).ToDictionary(Function(L) L.Split("="c)(0), Function(L) CInt(L.Split("="c)(1)))
         Xdotool("mousemove " & (Where("X") + 293) & " " & (Where("Y") + 133) & " click 1")
         Threading.Thread.Sleep(1500)
@@ -65,7 +72,6 @@ Public Class StartWithFileTests
             Assert.False(First.HasExited)
         Finally
             If Not First.HasExited Then First.Kill()
-            Window.ClearSettings()
         End Try
     End Sub
 End Class

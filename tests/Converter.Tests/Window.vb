@@ -27,6 +27,24 @@ Public Module Window
         Application.DoEvents()
     End Sub
 
+    '''<summary>
+    ''' Before the program is started as a process: a Converter that was killed leaves its
+    ''' single-instance pipe behind, and Mono's VB runtime then fails the next start.
+    '''</summary>
+    Public Sub NoStalePipe()
+        Dim Running = IO.Directory.GetDirectories("/proc").Any(Function(P)
+                                                                   Try
+                                                                       Return IO.File.ReadAllText(P & "/cmdline").Contains("Converter.exe")
+                                                                   Catch ex As Exception
+                                                                       Return False
+                                                                   End Try
+                                                               End Function)
+        If Running Then Exit Sub
+        For Each Pipe In IO.Directory.GetFiles("/tmp", "CoreFxPipe_" & Environment.UserName & "*")
+            IO.File.Delete(Pipe)
+        Next
+    End Sub
+
     '''<summary>Drops every setting the program or a test wrote, keeping the key and its subkeys.</summary>
     Public Sub ClearSettings()
         Using Key = Registry.CurrentUser.CreateSubKey("Software\Pelronor\Unit Converter")
