@@ -5,13 +5,6 @@
 ''' </summary>
 <Collection("Window")>
 Public Class FatalErrorTests
-    Private Shared Function Xdotool(ByVal Args As String) As String
-        Dim Run = Process.Start(New ProcessStartInfo("xdotool", Args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim Output = Run.StandardOutput.ReadToEnd()
-        Run.WaitForExit()
-        Return Output.Trim()
-    End Function
-
     Private Shared Program As Process
 
     Private Shared Function Windows() As String()

@@ -36,13 +36,6 @@ Public Class StartWithFileTests
         Return Process.Start(Info)
     End Function
 
-    Private Shared Function Xdotool(ByVal Args As String) As String
-        Dim Run = Process.Start(New ProcessStartInfo("xdotool", Args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim Output = Run.StandardOutput.ReadToEnd()
-        Run.WaitForExit()
-        Return Output.Trim()
-    End Function
-
     ''' <summary>Waits for the Migration dialog and clicks its Import button.</summary>
     Private Shared Sub ClickImport()
         Dim Dialog As String = ""

@@ -67,6 +67,14 @@ End Module
 
 ''' <summary>What a user does on the window: type into a number box, pick from the unit menu.</summary>
 Public Module User
+    ''' <summary>Runs xdotool, which drives the X display as a user's mouse and keys do.</summary>
+    Public Function Xdotool(ByVal Args As String) As String
+        Dim Run = Process.Start(New ProcessStartInfo("xdotool", Args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim Output = Run.StandardOutput.ReadToEnd()
+        Run.WaitForExit()
+        Return Output.Trim()
+    End Function
+
     ''' <summary>Types Text into a number box's own text box, as the keyboard does.</summary>
     Public Sub Type(ByVal Box As NumericUpDown, ByVal Text As String)
         Box.Focus()
