@@ -39,6 +39,9 @@ Public Class CypherTests
         Assert.Equal(DialogResult.OK, Result)
         Answer("Cancel_Button", Function() Shared_("WDialog_Show", 0, "Plain text"), Result)
         Assert.Equal(DialogResult.Cancel, Result)
+        ' Modes 9 and 13 put the UAC shield on OK through user32 (the stand-in library).
+        Assert.EndsWith(" - Documentation Error | Required Documentation Not Found.", Answer("OK_Button", Function() Shared_("PresetMode", 13)))
+        Assert.EndsWith(" - Dialog | Do you wish to synchronize clock with time server?", Answer("OK_Button", Function() Shared_("PresetMode", 9)))
         Dim Webware = CypherClass.GetField("WDialog").GetValue(Nothing)
         Assert.EndsWith(" - Example | Shown through Webware", Answer("OK_Button", Function() Webware.Webware("Shown through Webware", "Example", 2)))
     End Sub
