@@ -68,11 +68,7 @@ Public Class EpfTests
         Registry.CurrentUser.CreateSubKey(SlotKey)
         Slot(1, "mg", "st")
         Dialogs.Answer(Form, "Import")
-        Dim Second As New Threading.Thread(Sub()
-                                               Threading.Thread.Sleep(1500)
-                                               Dialogs.Answer(Form, "Import")
-                                           End Sub)
-        Second.Start()
+        Dialogs.Answer(Form, "Import", After:=1500)
         Form.Read_EPF(File)
         Dim Key = RegSTR & "\Quick_Convert"
         Assert.Equal({"mg", "kg", "g"}, {1, 2, 3}.Select(Function(N) Registry.GetValue(Key, "Int_Unit_" & N, Nothing)))
@@ -80,11 +76,7 @@ Public Class EpfTests
         Assert.NotNull(Registry.GetValue(Key, "Thumb_3", Nothing))
         ' The same file again: both pairs are there, so each is skipped with a message.
         Dialogs.Answer(Form, "OK_Button")
-        Dim Again As New Threading.Thread(Sub()
-                                              Threading.Thread.Sleep(1500)
-                                              Dialogs.Answer(Form, "OK_Button")
-                                          End Sub)
-        Again.Start()
+        Dialogs.Answer(Form, "OK_Button", After:=1500)
         Form.Read_EPF(File)
         Assert.Contains("Quick-Conversion Slot Already Present", Dialogs.Shown)
         Assert.Null(Registry.GetValue(Key, "Int_Unit_4", Nothing))
@@ -107,11 +99,7 @@ Public Class EpfTests
         ' The cooking screen's Import Recipe, through its file dialog and the Migration dialog.
         Window.Click(Form, Window.Find(Form, "SPC_Cooking"))
         Dialogs.Answer(Form, "Open", File)
-        Dim Confirm As New Threading.Thread(Sub()
-                                                Threading.Thread.Sleep(1500)
-                                                Dialogs.Answer(Form, "Import")
-                                            End Sub)
-        Confirm.Start()
+        Dialogs.Answer(Form, "Import", After:=1500)
         Window.Click(Form, Window.Find(Form, "SPC_Cooking_Option_AddIngBTN"))
         Assert.Contains("Soup", Dialogs.Shown)
         Assert.Equal("Soup", Window.Find(Form, "SPC_Cooking_Recipe_NameTXT").Text)
@@ -122,11 +110,7 @@ Public Class EpfTests
         Dim Pages As New Printing.PreviewPrintController
         Form.Print_Recipe.PrintController = Pages
         Dialogs.Answer(Form, "Print")
-        Dim PrintOK As New Threading.Thread(Sub()
-                                                Threading.Thread.Sleep(1500)
-                                                Dialogs.Answer(Form, "OK")
-                                            End Sub)
-        PrintOK.Start()
+        Dialogs.Answer(Form, "OK", After:=1500)
         Form.Read_EPF(File)
         Assert.Single(Pages.GetPreviewPageInfo())
     End Sub

@@ -32,11 +32,7 @@ Public Class LauncherMenuTests
         Assert.True(Form.ClientRectangle.Contains(Button.Location), Button.Bounds.ToString)
         Dim Popped = 0
         AddHandler Form.Launcher_Menu.Popup, Sub() Popped += 1
-        Dim Closer As New Threading.Thread(Sub()
-                                               Threading.Thread.Sleep(400)
-                                               Process.Start("xdotool", "mousemove 0 0 click 1").WaitForExit()
-                                           End Sub)
-        Closer.Start()
+        Dim Closer = User.ClickBesideMenu()
         Window.Click(Form, Button)
         Closer.Join()
         Assert.Equal(1, Popped)

@@ -83,15 +83,24 @@ Public Module User
     End Sub
 
     ''' <summary>
+    ''' Closes the menu that the next click pops up (Mono waits in it until then) by a click beside
+    ''' it, from a thread of its own; join the thread after that click.
+    ''' </summary>
+    Public Function ClickBesideMenu() As Threading.Thread
+        Dim Closer As New Threading.Thread(Sub()
+                                               Threading.Thread.Sleep(400)
+                                               Xdotool("mousemove 0 0 click 1")
+                                           End Sub)
+        Closer.Start()
+        Return Closer
+    End Function
+
+    ''' <summary>
     ''' Clicks a unit label, which pops Conversion_Menu up at it and waits in the menu, then
     ''' closes the menu by a click beside it (xdotool) and picks the item of that unit.
     ''' </summary>
     Public Sub PickUnit(ByVal Form As Converter.main, ByVal UnitLabel As String, ByVal Unit As String)
-        Dim Closer As New Threading.Thread(Sub()
-                                               Threading.Thread.Sleep(400)
-                                               Process.Start("xdotool", "mousemove 0 0 click 1").WaitForExit()
-                                           End Sub)
-        Closer.Start()
+        Dim Closer = ClickBesideMenu()
         Window.Click(Form, Window.Find(Form, UnitLabel))
         Closer.Join()
         Dim Item As MenuItem = Form.Conversion_Menu.MenuItems(Unit & "_menuitem")
@@ -107,12 +116,21 @@ Public Module Dialogs
     ''' Clicks the named button (OK_Button, Cancel_Button) of the next window that opens over the
     ''' main window, from inside its modal loop; the text it showed is kept in Shown.
     ''' </summary>
-    Public Sub Answer(ByVal Form As Converter.main, ByVal Button As String, Optional ByVal FileName As String = Nothing)
+    Public Sub Answer(ByVal Form As Converter.main, ByVal Button As String, Optional ByVal FileName As String = Nothing, Optional ByVal After As Integer = 0)
+        Poll(Form, Function() Press(Button, FileName), After)
+    End Sub
+
+    ''' <summary>
+    ''' From a thread of its own, waits After milliseconds (for a window that opens once an earlier
+    ''' one closes), then tries Attempt on the window's thread every 100 ms until it succeeds.
+    ''' </summary>
+    Private Sub Poll(ByVal Form As Converter.main, ByVal Attempt As Func(Of Boolean), ByVal After As Integer)
         Dim Helper As New Threading.Thread(
             Sub()
+                Threading.Thread.Sleep(After)
                 For Try_ As Integer = 1 To 100
                     Threading.Thread.Sleep(100)
-                    Dim Done As Boolean = Form.Invoke(Function() Press(Button, FileName))
+                    Dim Done As Boolean = Form.Invoke(Attempt)
                     If Done Then Exit Sub
                 Next
             End Sub)
@@ -124,20 +142,11 @@ Public Module Dialogs
 
     ''' <summary>Closes the next window titled Title that opens, from inside its modal loop.</summary>
     Public Sub CloseWindow(ByVal Form As Converter.main, ByVal Title As String)
-        Dim Helper As New Threading.Thread(
-            Sub()
-                For Try_ As Integer = 1 To 100
-                    Threading.Thread.Sleep(100)
-                    Dim Done As Boolean = Form.Invoke(Function()
-                                                          Dim Found = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(F) F.Visible AndAlso F.Text = Title)
-                                                          If Found IsNot Nothing Then Found.Close()
-                                                          Return Found IsNot Nothing
-                                                      End Function)
-                    If Done Then Exit Sub
-                Next
-            End Sub)
-        Helper.IsBackground = True
-        Helper.Start()
+        Poll(Form, Function()
+                       Dim Found = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(F) F.Visible AndAlso F.Text = Title)
+                       If Found IsNot Nothing Then Found.Close()
+                       Return Found IsNot Nothing
+                   End Function, 0)
     End Sub
 
     ''' <summary>Finds the button by name or text; a file dialog gets FileName typed first.</summary>
