@@ -104,8 +104,6 @@ namespace EFH
                 {
 
 
-                    if (args[1].EndsWith(@"/encrypt"))
-                    {
                         string AryResult = "";
 
                         string DateSTR = DateTime.Now.ToString();
@@ -147,7 +145,6 @@ namespace EFH
                             
                             Application.Exit();
                         }
-                    }
                 }
                 else if (args.Length >= 3 && args[0].ToString().ToLower().StartsWith("download[") == true)
                 {
