@@ -144,6 +144,7 @@ namespace EFH
                             File.WriteAllText(CmdArg, AryResult);
                             
                             Application.Exit();
+                            return;
                         }
                 }
                 else if (args.Length >= 3 && args[0].ToString().ToLower().StartsWith("download[") == true)

@@ -26,6 +26,8 @@ namespace EFH.Tests
             string epf = Path.Combine(folder, "recipe.epf");
             File.WriteAllText(epf, Recipe);
             Helper.Run(new[] { epf, "/encrypt", "/1000" });
+            Thread.Sleep(1000);
+            Assert.Empty(Helper.Running(epf));
             string backup = Directory.GetFiles(folder).Single(f => f != epf);
             Assert.EndsWith("_recipe.epf", backup);
             Assert.Equal(Recipe, File.ReadAllText(backup));
