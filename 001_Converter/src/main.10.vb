@@ -371,7 +371,7 @@ TopDownSlotOP:
 				If Not .ContainsKey("ml-c") Then .Add("ml-c", 240)
 				If Not .ContainsKey("ml-fl_oz_uk") Then .Add("ml-fl_oz_uk", 28.4130742)
 				If Not .ContainsKey("ml-fl_oz_us") Then .Add("ml-fl_oz_us", 29.5735296)
-				If Not .ContainsKey("ml-pt_uk") Then .Add("ml-pt_uk", 1759.75326)
+				If Not .ContainsKey("ml-pt_uk") Then .Add("ml-pt_uk", 568.26125)
 				If Not .ContainsKey("ml-pt_us") Then .Add("ml-pt_us", 473.176473)
 				If Not .ContainsKey("ml-qt_uk") Then .Add("ml-qt_uk", 1136.52297)
 				If Not .ContainsKey("ml-qt_us") Then .Add("ml-qt_us", 946.352946)

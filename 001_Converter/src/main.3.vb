@@ -185,7 +185,7 @@ Partial Public Class main
                             .Add("ml-fl_oz_us", 29.5735296)
                         End If
                         If Not .ContainsKey("ml-pt_uk") Then
-                            .Add("ml-pt_uk", 1759.75326)
+                            .Add("ml-pt_uk", 568.26125)
                         End If
                         If Not .ContainsKey("ml-pt_us") Then
                             .Add("ml-pt_us", 473.176473)
@@ -332,7 +332,7 @@ Partial Public Class main
                             .Add("ml-fl_oz_us", 29.5735296)
                         End If
                         If Not .ContainsKey("ml-pt_uk") Then
-                            .Add("ml-pt_uk", 1759.75326)
+                            .Add("ml-pt_uk", 568.26125)
                         End If
                         If Not .ContainsKey("ml-pt_us") Then
                             .Add("ml-pt_us", 473.176473)

@@ -65,6 +65,12 @@ Public Class ConversionTests
         User.Type(Window.Find(Form, "InitialVal"), "2")
         Window.Click(Form, Window.Find(Form, "ConvertBTN"))
         Assert.Equal("2,000,000.000", Window.Find(Form, "ConversionVal").Text)
+        Form.Initiate_Selection()
+        Window.Click(Form, Window.Find(Form, "CG_Volume"))
+        User.PickUnit(Form, "ConversionUnit", "pt_uk")
+        User.Type(Window.Find(Form, "InitialVal"), "1")
+        Window.Click(Form, Window.Find(Form, "ConvertBTN"))
+        Assert.Equal("1.760", Window.Find(Form, "ConversionVal").Text)
     End Sub
 
     <Fact>
