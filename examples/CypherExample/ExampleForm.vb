@@ -55,7 +55,8 @@ Public Class ExampleForm
 
     ''' <summary>The helpers on input made here.</summary>
     Private Sub Helpers()
-        Print("ApplyFont: " & Cypher.Cypher_Module.ApplyFont(11, FontStyle.Regular).Name)
+        ' The collection behind the label's font: another ApplyFont would replace it and free that font.
+        Print("ApplyFont: " & Cypher.Cypher_Module.PelronorFonts.Families(0).Name)
         Print("AES round trip: " & Encryption.AESDecrypt(Encryption.AESEncrypt("Hello, Cypher", "password", "saltsalt"), "password", "saltsalt"))
         Print("EF_1000 round trip: " & Encryption.EF_Decrypt_1000(Encryption.EF_Encrypt_1000("<Root/>", "password", "saltsalt"), "password", "saltsalt"))
         Dim Plain = IO.Path.GetTempFileName()
