@@ -134,7 +134,7 @@ Partial Public Class main
                     End If
                     Me.Height -= 4
                 End If
-            ' This view only shrinks, and it leaves Pelronor_BTN where the previous view placed it.
+            ' This view grows or shrinks toward 192, and it leaves Pelronor_BTN where the previous view placed it.
             Case = "SPC_Cooking"
                 If Me.ClientSize.Height = 192 Then
                     With Pelronor_BTN
@@ -157,7 +157,7 @@ Partial Public Class main
                             Me.BackgroundImage = Nothing
                         End If
                     End If
-                    Me.Height -= 4
+                    Me.Height += If(Me.ClientSize.Height < 192, 4, -4)
                 End If
         End Select
 

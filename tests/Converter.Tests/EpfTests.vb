@@ -115,6 +115,19 @@ Public Class EpfTests
         Assert.Single(Pages.GetPreviewPageInfo())
     End Sub
 
+    <Fact>
+    Public Sub Recipe_Opened_While_A_Conversion_Shows_Grows_Into_The_Cooking_View()
+        Window.Click(Form, Window.Find(Form, "CG_Mass"))
+        Window.Pump(1500)
+        Dialogs.Answer(Form, "Import")
+        Form.Read_EPF(Epf("soup.epf", "<Root><Meta><App>Unit Converter</App><Ver>2.5.0.0</Ver><Min_Ver>2.5.0.0</Min_Ver><Type>RCP</Type><Type_Ver>1000</Type_Ver></Meta>" &
+                      "<Spec_0><RCP_Name>Soup</RCP_Name><RCP_Desc>Hot</RCP_Desc><RCP_Serve>2</RCP_Serve><Ingred_Name_0>Water</Ingred_Name_0><Ingred_Qty_0>400</Ingred_Qty_0><Ingred_Unit_0>g</Ingred_Unit_0></Spec_0></Root>"))
+        Window.Pump(1500)
+        Assert.Equal(192, Form.ClientSize.Height)
+        Assert.Equal({"Soup", "2"}, {Window.Find(Form, "SPC_Cooking_Recipe_NameTXT").Text, Window.Find(Form, "SPC_Cooking_Recipe_ServeNUD").Text})
+        Assert.Contains("Water", DirectCast(Window.Find(Form, "SPC_Cooking_Recipe_IngredientTXT"), DomainUpDown).Items.Cast(Of String))
+    End Sub
+
     Private Function Profile(ByVal App As String, ByVal MinVer As String) As String
         Return "<Root><Meta><App>" & App & "</App><Ver>2.5.0.0</Ver><Min_Ver>" & MinVer & "</Min_Ver><Type>PRO</Type><Type_Ver>1000</Type_Ver></Meta>" &
                "<Spec_0><DP>0</DP><DS>0</DS><IN>2</IN><Area_Con>ac</Area_Con><Area_Int>ha</Area_Int><Den_Int>g</Den_Int><Length_Con>in</Length_Con><Length_Int>cm</Length_Int>" &
