@@ -15,8 +15,10 @@ Public Class ConversionTests
         Form.Initiate_Selection()
     End Sub
 
-    Private Function Convert(ByVal Group As String, ByVal Value As String) As String
+    Private Function Convert(ByVal Group As String, ByVal Value As String, Optional ByVal IntUnit As String = Nothing, Optional ByVal ConUnit As String = Nothing) As String
         Window.Click(Form, Window.Find(Form, "CG_" & Group))
+        If IntUnit IsNot Nothing Then User.PickUnit(Form, "InitialUnit", IntUnit)
+        If ConUnit IsNot Nothing Then User.PickUnit(Form, "ConversionUnit", ConUnit)
         User.Type(Window.Find(Form, "InitialVal"), Value)
         Window.Click(Form, Window.Find(Form, "ConvertBTN"))
         Return Window.Find(Form, "ConversionVal").Text
@@ -58,29 +60,15 @@ Public Class ConversionTests
 
     <Fact>
     Public Sub Picked_Units_Convert()
-        Window.Click(Form, Window.Find(Form, "CG_Mass"))
-        User.PickUnit(Form, "InitialUnit", "kg")
-        User.PickUnit(Form, "ConversionUnit", "mg")
+        Assert.Equal("2,000,000.000", Convert("Mass", "2", "kg", "mg"))
         Assert.Equal({"kg", "mg"}, {Form.Int_Unit, Form.Con_Unit})
-        User.Type(Window.Find(Form, "InitialVal"), "2")
-        Window.Click(Form, Window.Find(Form, "ConvertBTN"))
-        Assert.Equal("2,000,000.000", Window.Find(Form, "ConversionVal").Text)
         Form.Initiate_Selection()
-        Window.Click(Form, Window.Find(Form, "CG_Volume"))
-        User.PickUnit(Form, "ConversionUnit", "pt_uk")
-        User.Type(Window.Find(Form, "InitialVal"), "1")
-        Window.Click(Form, Window.Find(Form, "ConvertBTN"))
-        Assert.Equal("1.760", Window.Find(Form, "ConversionVal").Text)
+        Assert.Equal("1.760", Convert("Volume", "1", ConUnit:="pt_uk"))
     End Sub
 
     <Fact>
     Public Sub Temperature_Offsets()
-        Window.Click(Form, Window.Find(Form, "CG_Temperature"))
-        User.PickUnit(Form, "InitialUnit", "deg_f")
-        User.PickUnit(Form, "ConversionUnit", "deg_k")
-        User.Type(Window.Find(Form, "InitialVal"), "212")
-        Window.Click(Form, Window.Find(Form, "ConvertBTN"))
-        Assert.Equal("373.150°", Window.Find(Form, "ConversionVal").Text)
+        Assert.Equal("373.150°", Convert("Temperature", "212", "deg_f", "deg_k"))
     End Sub
 
     <Fact>
