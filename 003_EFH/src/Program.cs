@@ -104,7 +104,7 @@ namespace EFH
                 {
 
 
-                        string AryResult = "";
+                        string AryResult = null;
 
                         string DateSTR = DateTime.Now.ToString();
                         DateSTR = DateSTR.Replace("/", "");
@@ -158,7 +158,7 @@ namespace EFH
 
                     if (IsAdmin() == false)   
                     {
-                        Elevate(args[0] + " " + args[1] + " " + args[2]);
+                        Elevate("\"" + args[0] + "\" \"" + args[1] + "\" \"" + args[2] + "\"");
                     }
                     else
                     {
@@ -306,7 +306,7 @@ namespace EFH
                         {
                             if (IsAdmin() == false)
                             {
-                                Elevate(CmdArg);
+                                Elevate("\"" + CmdArg + "\"");
                             }
                             else
                             {
