@@ -248,7 +248,7 @@ Oops:   Return Nothing
 		Private Shadows Const WM_SETCURSOR As Integer = 32
 		Private Shadows Const IDC_HAND As Long = 32649
 
-		Private Declare Function LoadCursor Lib "user32.dll" Alias "LoadCursor" (ByVal instance As Integer, ByVal nCursorNum As Integer) As Integer
+		Private Declare Function LoadCursor Lib "user32.dll" Alias "LoadCursorA" (ByVal instance As Integer, ByVal nCursorNum As Integer) As Integer
 		Private Declare Function SetCursor Lib "user32.dll" Alias "SetCursor" (ByVal nCursorNum As Integer) As Integer
 		Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
 			' WM_SETCURSOR (32) is answered with the system hand cursor and not passed on, so the
@@ -263,7 +263,7 @@ Oops:   Return Nothing
 		Private Shadows Const WM_SETCURSOR As Integer = 32
 		Private Shadows Const IDC_HAND As Long = 32649
 
-		Private Declare Function LoadCursor Lib "user32.dll" Alias "LoadCursor" (ByVal instance As Integer, ByVal nCursorNum As Integer) As Integer
+		Private Declare Function LoadCursor Lib "user32.dll" Alias "LoadCursorA" (ByVal instance As Integer, ByVal nCursorNum As Integer) As Integer
 		Private Declare Function SetCursor Lib "user32.dll" Alias "SetCursor" (ByVal nCursorNum As Integer) As Integer
 		Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
 			If m.Msg = WM_SETCURSOR Then
@@ -276,7 +276,7 @@ Oops:   Return Nothing
 		Private Shadows Const WM_SETCURSOR As Integer = 32
 		Private Shadows Const IDC_HAND As Long = 32649
 
-		Private Declare Function LoadCursor Lib "user32.dll" Alias "LoadCursor" (ByVal instance As Integer, ByVal nCursorNum As Integer) As Integer
+		Private Declare Function LoadCursor Lib "user32.dll" Alias "LoadCursorA" (ByVal instance As Integer, ByVal nCursorNum As Integer) As Integer
 		Private Declare Function SetCursor Lib "user32.dll" Alias "SetCursor" (ByVal nCursorNum As Integer) As Integer
 		Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
 			If m.Msg = WM_SETCURSOR Then

@@ -25,7 +25,7 @@ Partial Public Class Cypher
         WDialog.MsgLB.Text = Text
         Return WDialog.ShowDialog()
     End Function
-    Public Sub PelronorBTN_Variables(Optional ByVal WebsiteSTR As String = Nothing, Optional ByVal ProductSTR As String = Nothing, Optional ByVal TwitterSTR As String = Nothing, Optional ByVal FaceBkSTR As String = Nothing)
+    Public Sub PelronorBTN_Variables(Optional ByRef WebsiteSTR As String = Nothing, Optional ByRef ProductSTR As String = Nothing, Optional ByRef TwitterSTR As String = Nothing, Optional ByRef FaceBkSTR As String = Nothing)
         On Error Resume Next
         If WebsiteSTR IsNot Nothing Then
             WebsiteSTR = PelronorBTN_Website
@@ -61,7 +61,7 @@ Partial Public Class Cypher
         ElseIf Mode = 2 Then
             WDialog.MsgIconPIC.Image = SystemIcons.Information.ToBitmap
             Dialog.ModeSTR = "Dialog"
-        ElseIf Mode = 3 Then
+        ElseIf Mode = 3 And Not Code.EndsWith("F") Then
             WDialog.MsgIconPIC.Image = SystemIcons.Error.ToBitmap
             Dialog.ModeSTR = "Error"
         ElseIf Mode = 3 And Code.EndsWith("F") Then
@@ -71,6 +71,8 @@ Partial Public Class Cypher
         
         If Mode = 0 Then
             WDialog.MsgLB.Text = Code
+        ElseIf Mode = 4 Then
+            WDialog.MsgLB.Text = "Are you sure you want to exit?"
         ElseIf Mode = 1 Then
             ' Background codes and colour element names get a suffix, e.g. "Full" shows "Deleting
             ' : Full Background" and "MenuText" shows "Deleting : MenuText Color".
@@ -129,7 +131,7 @@ Partial Public Class Cypher
             WDialog.MsgLB.Text = "Are you sure you want to exit?"
         ElseIf Mode = 10 Then
             ' Mode 10 relabels the buttons: OK means minimize to the tray and Cancel means exit.
-            WDialog.MsgLB.Text = "Would you like to minimize " & Dialog.Program & " to the tray or exit?"
+            WDialog.MsgLB.Text = "Would you like to minimize " & Application.ProductName & " to the tray or exit?"
             WDialog.OK_Button.Text = "Minimize"
             WDialog.Cancel_Button.Text = "Exit"
         ElseIf Mode = 6 Then
@@ -171,7 +173,7 @@ Partial Public Class Cypher
         Dim AdURL_BS() As Byte = Nothing
 
         If Program = "ClockED" Then AdURL_BS = System.Text.Encoding.Unicode.GetBytes("http://www.vendor.example/wh/clocked.exml")
-        Microsoft.Win32.Registry.SetValue("HKEY_CURRENT_USER\Software\Pelronor\" & Program, "AdURL", AdURL_BS)
+        If AdURL_BS IsNot Nothing Then Microsoft.Win32.Registry.SetValue("HKEY_CURRENT_USER\Software\Pelronor\" & Program, "AdURL", AdURL_BS)
 
         Return Nothing
     End Function
@@ -354,7 +356,7 @@ Offline_Service:
         End If
         Return retValue
 MF_ICON_FAILED:
-        Return My.Resources.ResourceManager.GetObject(DefaultIco)
+        Return If(DefaultIco Is Nothing, Nothing, My.Resources.ResourceManager.GetObject(DefaultIco))
 
     End Function
 

@@ -39,7 +39,7 @@ Public Module Cypher_Module
         Private Const WM_SETCURSOR = &H20
         Private Const IDC_HAND As Long = 32649 ' = &H7F89
         Private Declare Function LoadCursor Lib "user32.dll" _
-        Alias "LoadCursor" _
+        Alias "LoadCursorA" _
         (ByVal instance As Integer, _
         ByVal nCursorNum As Integer) As Integer
 
@@ -69,7 +69,7 @@ Public Module Cypher_Module
         Private Const WM_SETCURSOR = &H20
         Private Const IDC_HAND As Long = 32649 ' = &H7F89
         Private Declare Function LoadCursor Lib "user32.dll" _
-        Alias "LoadCursor" _
+        Alias "LoadCursorA" _
         (ByVal instance As Integer, _
         ByVal nCursorNum As Integer) As Integer
 

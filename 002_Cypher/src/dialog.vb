@@ -107,6 +107,7 @@ Partial Public Class dialog
     ''' </summary>
     Public Function GetByteArrayFromImage(
                                           ByVal img As Bitmap) As Byte()
+        ms.SetLength(0)
         img.Save(ms, co)
         ' VB declares the upper bound, so Length - 1 gives exactly Length bytes: a 500-byte stream
         ' gives indices 0 to 499.
@@ -165,7 +166,7 @@ Partial Public Class dialog
         If Mode = DialogMode.Exit_Mode Then
             MsgLB.Text = "Are you sure you want to exit?"
         ElseIf Mode = DialogMode.MinExit_Mode Then
-            MsgLB.Text = "Would you like to minimize " & Program & " to the tray or exit?"
+            MsgLB.Text = "Would you like to minimize " & Application.ProductName & " to the tray or exit?"
             OK_Button.Text = "Minimize"
             Cancel_Button.Text = "Exit"
         ElseIf Mode = DialogMode.SetTime_Mode Then
@@ -213,7 +214,7 @@ Partial Public Class dialog
         ElseIf Mode = DialogMode.Dialog_Mode Then
             MsgIconPIC.Image = SystemIcons.Information.ToBitmap
             ModeSTR = "Dialog"
-        ElseIf Mode = DialogMode.Error_Mode Then
+        ElseIf Mode = DialogMode.Error_Mode And Not Code.EndsWith("F") Then
             MsgIconPIC.Image = SystemIcons.Error.ToBitmap
             ModeSTR = "Error"
         ElseIf Mode = DialogMode.Error_Mode And Code.EndsWith("F") Then
@@ -223,6 +224,8 @@ Partial Public Class dialog
 
         If Mode = DialogMode.Confirm_Mode Then
             MsgLB.Text = Code
+        ElseIf Mode = DialogMode.Exit_Mode Then
+            MsgLB.Text = "Are you sure you want to exit?"
         ElseIf Mode = DialogMode.Del_Custom_Mode Then
             ' Exact names gain " Background" and the listed suffixes gain " Color": "Full" becomes
             ' "Deleting : Full Background". Here the two rules are exclusive, unlike in
@@ -846,7 +849,7 @@ Partial Public Class dialog
             Else
                 WH11_2_Val_Next += 1
             End If
-            If Advert_One.ContainsKey(WH11_2_Val_Next) = False Then
+            If Advert_Spec_1.ContainsKey(WH11_2_Val_Next) = False Then
                 DI_Delegate.BeginInvoke(Nothing, Nothing)
             End If
         End If

@@ -4,7 +4,7 @@
  * go on as they would after a successful call. */
 #include <stdint.h>
 
-int LoadCursor(int instance, int cursor) { (void)instance; return cursor; }
+int LoadCursorA(int instance, int cursor) { (void)instance; return cursor; }
 int SetCursor(int cursor) { return cursor; }
 int HideCaret(intptr_t window) { (void)window; return 1; }
 int ShowCaret(intptr_t window) { (void)window; return 1; }

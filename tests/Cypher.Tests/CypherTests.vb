@@ -56,6 +56,7 @@ Public Class CypherTests
         Assert.Equal("Error Code: #12", Text("12", 3, Nothing))
         Assert.Equal("Are you sure you wish to reset Colors?", Text("Colors", 5, Nothing))
         Assert.Equal("Any text", Text("Any text", 2, Nothing))
+        Assert.Equal("Are you sure you want to exit?", Text("Exit", 4, Nothing))
     End Sub
 
     <Fact>
@@ -75,6 +76,11 @@ Public Class CypherTests
         Button.GetType.GetProperty("BackIMG").SetValue(Button, False)
         GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Button, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
         Assert.Same(Pressed, Button.BackgroundImage)
+        ' The mouse over a Cypher label or image raises WM_SETCURSOR, which loads the hand cursor.
+        For Each Name In {"Cypher.Cypher_Module+Cypher_Label", "Cypher.Cypher_Module+Cypher_Image"}
+            Dim Hand As Control = Activator.CreateInstance(CypherType(Name))
+            Hand.GetType.GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Hand, {Message.Create(IntPtr.Zero, &H20, IntPtr.Zero, IntPtr.Zero)})
+        Next
     End Sub
 
     <Fact>

@@ -175,6 +175,9 @@ GenErr:
                 Dim g As Graphics
                 g = Graphics.FromImage(MyBitmap)
                 g.DrawImage(MyBitmapNoSpace, 0, 0, New Rectangle(Xmin, Ymin, NewImageWidth, NewImageHeight), GraphicsUnit.Pixel)
+                g.Dispose()
+                MyBitmapNoSpace.Dispose()
+                b.Dispose()
 
             End If
             Return MyBitmap

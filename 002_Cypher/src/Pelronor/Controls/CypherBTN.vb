@@ -108,7 +108,7 @@ Public Class CypherBTN
     Protected Overrides Sub OnMouseLeave(ByVal e As System.EventArgs)
         Try
             With Me
-                If PresIMG IsNot Nothing Then
+                If PresIMG IsNot Nothing Or HoveIMG IsNot Nothing Then
                     If BackIMG = True Then
                         .BackgroundImage = BaseIMG
                         .Image = NormIMG

@@ -167,13 +167,13 @@ Cont:
     ''' </summary>
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         On Error Resume Next
+        MyBase.OnPaint(e)
 
         If IsTriggerActive = False Then
             e.Graphics.DrawRectangle(Pens.Black, New Rectangle(New Point(0, 0), New Size(Me.Width - 1, Me.Height - 1)))
         Else
             e.Graphics.DrawRectangle(Pens.Maroon, New Rectangle(New Point(0, 0), New Size(Me.Width - 1, Me.Height - 1)))
         End If
-        MyBase.OnPaint(e)
 
     End Sub
 #End Region

@@ -21,7 +21,7 @@ Public Class Windows_Registry
         Dim SubKeyNames() As String = Registry.CurrentUser.OpenSubKey(Loc).GetValueNames
         For Each SubKeyName2 In SubKeyNames
             If SubKeyName2 = Val Then
-                If Registry.CurrentUser.OpenSubKey(Loc).GetValue(Val, Nothing) = Nothing Then
+                If Registry.CurrentUser.OpenSubKey(Loc).GetValue(Val, Nothing) Is Nothing Then
                     ValueExists = False
                 Else
                     ValueExists = True
