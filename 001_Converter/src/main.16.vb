@@ -696,7 +696,7 @@ Public Class main
                 Second_Txt_Value.Text = CDbl(First_Txt_Value.Text) * 0.00011959
             End If
             'Sq. cm:Sq. Mile
-            If First_Combo.Text = "Sq. cm" And Second_Combo.Text = "Sq. Metre" Then
+            If First_Combo.Text = "Sq. cm" And Second_Combo.Text = "Sq. Mile" Then
                 Second_Txt_Value.Text = "Error"
             End If
             'Sq. cm:Sq. ft.
@@ -723,7 +723,7 @@ Public Class main
             End If
             'Sq. Metre:Hectare
             If First_Combo.Text = "Sq. Metre" And Second_Combo.Text = "Hectare" Then
-                Second_Txt_Value.Text = CDbl(First_Txt_Value.Text) * 0.001
+                Second_Txt_Value.Text = CDbl(First_Txt_Value.Text) * 0.0001
             End If
             'Sq. Metre:Sq. in.
             If First_Combo.Text = "Sq. Metre" And Second_Combo.Text = "Sq. in." Then
@@ -765,7 +765,7 @@ Public Class main
             End If
             'Sq. km:Sq. in.
             If First_Combo.Text = "Sq. km" And Second_Combo.Text = "Sq. in." Then
-                Second_Txt_Value.Text = CDbl(First_Txt_Value.Text) * 15500031
+                Second_Txt_Value.Text = CDbl(First_Txt_Value.Text) * 1550003100
             End If
             'Sq. km:Sq. Yard
             If First_Combo.Text = "Sq. km" And Second_Combo.Text = "Sq. Yard" Then
@@ -791,7 +791,7 @@ Public Class main
             End If
             'Acre:Sq. km
             If First_Combo.Text = "Acre" And Second_Combo.Text = "Sq. km" Then
-                Second_Txt_Value.Text = CDbl(First_Txt_Value.Text) * 40468564.22
+                Second_Txt_Value.Text = CDbl(First_Txt_Value.Text) * 0.0040468564
             End If
             'Acre:Acre
             If First_Combo.Text = "Acre" And Second_Combo.Text = "Acre" Then
@@ -815,7 +815,7 @@ Public Class main
             End If
             'Acre:Sq. ft.
             If First_Combo.Text = "Acre" And Second_Combo.Text = "Sq. ft." Then
-                Second_Txt_Value.Text = CDbl(First_Txt_Value.Text) * 4559.99
+                Second_Txt_Value.Text = CDbl(First_Txt_Value.Text) * 43560
             End If
 
             '---Hectare---

@@ -37,11 +37,11 @@ Partial Public Class main
                     .Add("sq_cm-a", 1000000)
                     ' 1 a = 100 sq_m = 10^6 sq_cm. 1 ha = 100 m x 100 m = 10^8 sq_cm.
                     .Add("sq_cm-ha", 100000000)
-                    .Add("sq_cm-sq_in", 6.4516129)
+                    .Add("sq_cm-sq_in", 6.4516)
                     .Add("sq_cm-sq_ft", 929.0304)
-                    .Add("sq_cm-sq_yd", 8355.363642136434)
-                    .Add("sq_cm-sq_mi", 25906735.751295336)
-                    .Add("sq_cm-ac", 40469445.56859571)
+                    .Add("sq_cm-sq_yd", 8361.2736)
+                    .Add("sq_cm-sq_mi", 25899881103.36)
+                    .Add("sq_cm-ac", 40468564.224)
                 End If
                 ' Disabled items serve as headings and "-" items render as separators. The order
                 ' here is the order shown in the menu.
@@ -90,16 +90,16 @@ Partial Public Class main
                         .Add("mm-km", 1000000)
                     End If
                     If Not .ContainsKey("mm-in") Then
-                        .Add("mm-in", 25.38071)
+                        .Add("mm-in", 25.4)
                     End If
                     If Not .ContainsKey("mm-ft") Then
                         .Add("mm-ft", 304.8)
                     End If
                     If Not .ContainsKey("mm-yd") Then
-                        .Add("mm-yd", 914.0767)
+                        .Add("mm-yd", 914.4)
                     End If
                     If Not .ContainsKey("mm-mi") Then
-                        .Add("mm-mi", 1609269.3)
+                        .Add("mm-mi", 1609344)
                     End If
                 End If
                 Conversion_Menu.MenuItems.AddRange(New MenuItem() _
@@ -131,10 +131,9 @@ Partial Public Class main
                 Else
                     Con_Unit = Registry.GetValue(RegSTR, "Mass_Con", "oz")
                 End If
-                ' Uses And, so this block is skipped as soon as the mg entries exist, even when an
-                ' earlier call with Caller_Val 6 left the ml entries out. Only the Volume branch,
-                ' which uses Or, adds a missing set later.
-                If Not .ContainsKey("mg-mg") And Not .ContainsKey("ml-ml") Then
+                ' Runs while either set is missing, so the ml entries that an earlier call with
+                ' Caller_Val 6 left out are added later.
+                If Not .ContainsKey("mg-mg") Or Not .ContainsKey("ml-ml") Then
                     If Not .ContainsKey("mg-mg") Then
                         .Add("mg-mg", 1)
                     End If
@@ -148,19 +147,19 @@ Partial Public Class main
                         .Add("mg-tonne", 1000000000)
                     End If
                     If Not .ContainsKey("mg-oz") Then
-                        .Add("mg-oz", 28352.707683583783)
+                        .Add("mg-oz", 28349.523125)
                     End If
                     If Not .ContainsKey("mg-lb") Then
-                        .Add("mg-lb", 448000)
+                        .Add("mg-lb", 453592.37)
                     End If
                     If Not .ContainsKey("mg-ton_short") Then
-                        .Add("mg-ton_short", 900000000)
+                        .Add("mg-ton_short", 907184740)
                     End If
                     If Not .ContainsKey("mg-ton_long") Then
-                        .Add("mg-ton_long", 1016000000)
+                        .Add("mg-ton_long", 1016046908.8)
                     End If
                     If Not .ContainsKey("mg-st") Then
-                        .Add("mg-st", 6350291.8)
+                        .Add("mg-st", 6350293.18)
                     End If
                     If Not (Caller_Val = 6) Then
                         If Not .ContainsKey("ml-ml") Then
@@ -291,19 +290,19 @@ Partial Public Class main
                         .Add("mg-tonne", 1000000000)
                     End If
                     If Not .ContainsKey("mg-oz") Then
-                        .Add("mg-oz", 28352.707683583783)
+                        .Add("mg-oz", 28349.523125)
                     End If
                     If Not .ContainsKey("mg-lb") Then
-                        .Add("mg-lb", 448000)
+                        .Add("mg-lb", 453592.37)
                     End If
                     If Not .ContainsKey("mg-ton_short") Then
-                        .Add("mg-ton_short", 900000000)
+                        .Add("mg-ton_short", 907184740)
                     End If
                     If Not .ContainsKey("mg-ton_long") Then
-                        .Add("mg-ton_long", 1016000000)
+                        .Add("mg-ton_long", 1016046908.8)
                     End If
                     If Not .ContainsKey("mg-st") Then
-                        .Add("mg-st", 6350291.8)
+                        .Add("mg-st", 6350293.18)
                     End If
                     ' Mass_Only is set only inside this block. Once both tables are loaded, the
                     ' full volume-and-mass menu is shown whatever Caller_Val is.

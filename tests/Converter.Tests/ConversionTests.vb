@@ -50,12 +50,12 @@ Public Class ConversionTests
         Registry.SetValue(RegSTR, "DP", 1)
         Registry.SetValue(RegSTR, "DS", 0)
         Registry.SetValue(RegSTR, "IN", 5)
-        Assert.Equal("49420.0", Convert("Area", "20000"))
+        Assert.Equal("49421.1", Convert("Area", "20000"))
         Dim Box As NumericUpDown = Window.Find(Form, "InitialVal")
         Assert.Equal({1D, 5D}, {CDec(Box.DecimalPlaces), Box.Increment})
         Form.Initiate_Selection()
         Registry.SetValue(RegSTR, "DS", 1)
-        Assert.Equal("49,420.0", Convert("Area", "20000"))
+        Assert.Equal("49,421.1", Convert("Area", "20000"))
     End Sub
 
     <Fact>
@@ -64,6 +64,12 @@ Public Class ConversionTests
         Assert.Equal({"kg", "mg"}, {Form.Int_Unit, Form.Con_Unit})
         Form.Initiate_Selection()
         Assert.Equal("1.760", Convert("Volume", "1", ConUnit:="pt_uk"))
+        ' Imperial units by their exact metric definitions.
+        For Each Case_ In {"Mass kg lb 2.205", "Mass tonne ton_short 1.102", "Length m in 39.370", "Area sq_m sq_yd 1.196", "Area sq_km sq_mi 0.386"}
+            Dim Part = Case_.Split(" "c)
+            Form.Initiate_Selection()
+            Assert.Equal(Part(3), Convert(Part(0), "1", Part(1), Part(2)))
+        Next
     End Sub
 
     <Fact>
@@ -115,6 +121,12 @@ Public Class ConversionTests
         Window.Click(Form, Window.Find(Form, "SPC_BMI_Option_ResetBTN"))
         Assert.False(Result.Visible)
         Assert.Equal(0D, DirectCast(Window.Find(Form, "SPC_BMI_InitialVal"), NumericUpDown).Value)
+        ' With no decimal places shown, the height still counts as 1.75 m.
+        Registry.SetValue(RegSTR, "DP", 0)
+        User.Type(Window.Find(Form, "SPC_BMI_InitialVal"), "70")
+        User.Type(Window.Find(Form, "SPC_BMI_InitialVal2"), "1.75")
+        Window.Click(Form, Window.Find(Form, "SPC_BMI_ConvertBTN"))
+        Assert.Equal("BMI: 22.9 - Desirable", Result.Text)
     End Sub
 
     <Fact>
