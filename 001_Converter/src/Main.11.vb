@@ -360,7 +360,7 @@ Partial Public Class main
                 With SPC_Cooking_Recipe_NameTXT
                     .Enabled = True
                     .Visible = True
-                    If SPC_Cooking_Recipe_NameSTR IsNot "Untitled Recipe" Then
+                    If SPC_Cooking_Recipe_NameSTR <> "Untitled Recipe" Then
                         .Text = SPC_Cooking_Recipe_NameSTR
                     Else
                         .Text = "Recipe Name"

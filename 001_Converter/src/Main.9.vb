@@ -384,12 +384,13 @@ LeftClick:
                                         ' Reformats a stored unit key for display, for example
                                         ' "gal_uk" becomes "gal - UK". Only one of "uk" or "us" is
                                         ' replaced.
-                                        If Int_Unit.Contains("_") = True Then
-                                            Int_Unit = Int_Unit.Replace("_", " - ")
-                                            If Int_Unit.Contains("uk") Then
-                                                Int_Unit = Int_Unit.Replace("uk", "UK")
-                                            ElseIf Int_Unit.Contains("us") Then
-                                                Int_Unit = Int_Unit.Replace("us", "US")
+                                        Dim Unit_Text As String = Int_Unit
+                                        If Unit_Text.Contains("_") = True Then
+                                            Unit_Text = Unit_Text.Replace("_", " - ")
+                                            If Unit_Text.Contains("uk") Then
+                                                Unit_Text = Unit_Text.Replace("uk", "UK")
+                                            ElseIf Unit_Text.Contains("us") Then
+                                                Unit_Text = Unit_Text.Replace("us", "US")
                                             End If
                                         End If
                                         SPC_Cooking_IngredName(currentINDX) = Nothing
@@ -418,6 +419,7 @@ NextItem:
                                                 GoTo NextItem 'Simple repetition that is to ensure that all null entries between the values are removed.
                                             End If
                                         Next r
+                                        If SPC_Cooking_IngredIndx > 0 Then SPC_Cooking_IngredIndx -= 1
                                         .SelectedItem = .Items(0)
                                     End With
                                 Catch f As Exception

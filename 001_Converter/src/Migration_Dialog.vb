@@ -343,6 +343,8 @@ Public Class Migration_Dialog
         ' The 88 x 73 rectangle sits inside the 90 x 75 thumbnail, because a 1-pixel pen draws one
         ' pixel past the width and height. Update it if the thumbnail size changes.
         g.DrawRectangle(myPen, New Rectangle(New Point(0, 0), New Size(88, 73)))
+        myPen.Dispose()
+        g.Dispose()
         MyBase.OnPaint(e)
     End Sub
 

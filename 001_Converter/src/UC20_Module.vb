@@ -6,8 +6,8 @@ Public Module UC20_Module
 	Public UC20_Density_BackColor As Color
 
 	Sub New()
-		Pelronor_Red = Color.FromArgb(8985116)
-		Pelronor_Green = Color.FromArgb(31026) 'Pelronor Green
+		Pelronor_Red = Color.FromArgb(255, Color.FromArgb(8985116))
+		Pelronor_Green = Color.FromArgb(255, Color.FromArgb(31026)) 'Pelronor Green
 
 		' Each channel passes through Byte, so a constant outside 0 to 255 fails at compile time.
 		UC20_Button_ForeColor = Color.FromArgb(CType(CType(98, Byte), Integer), CType(CType(140, Byte), Integer), CType(CType(178, Byte), Integer))
@@ -139,9 +139,10 @@ oy:     Return Nothing
             End If
             If Not Excl_Height Then
                 If .PreferredSize.Height < .MaximumSize.Height And .PreferredSize.Height > .Size.Height Then
-                    NH = .PreferredSize.Width
+                    NH = .PreferredSize.Height
                 End If
             End If
+            .Size = New Size(NW, NH)
         End With
     End Sub
     Function GetDefaultUnit(ByVal sender As Object, ByVal e As System.EventArgs, Optional ConUnit As Boolean = False) As Image
@@ -375,14 +376,14 @@ Oops:   Return Nothing
 			' The caret is hidden before the base class changes the selection.
 			main.Hide_Carat()
 			With Me
-				If .Items.Count <= 1 Then .SelectedIndex = 0
+				If .Items.Count = 1 Then .SelectedIndex = 0
 			End With
 			MyBase.UpButton()
 		End Sub
 		Public Overrides Sub DownButton()
 			main.Hide_Carat()
 			With Me
-				If .Items.Count <= 1 Then .SelectedIndex = 0
+				If .Items.Count = 1 Then .SelectedIndex = 0
 			End With
 			MyBase.DownButton()
 		End Sub

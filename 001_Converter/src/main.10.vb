@@ -181,7 +181,7 @@ TopDownSlotOP:
 
 		Dim GetFinalVal As Double
 		DP_Int = CInt(Registry.GetValue(RegSTR, "DP", 3))
-		' Table values are base units per one unit. For 2 kg to lb: 2 × 10^6 / 448000 ≈ 4.464.
+		' Table values are base units per one unit. For 2 kg to lb: 2 × 10^6 / 453592.37 ≈ 4.409.
 		If Bas_Unit <> "deg_c" Then
 			Dim GetIntrUVA As Double = CDbl(InitialIncarnation.Value) * UC20CA.Item(GetIntrUSTR & "-" & IntUnit)
 			Dim GetConUVA As Double = GetIntrUVA / UC20CA.Item(GetConUSTR & "-" & ConUnit)
@@ -190,22 +190,22 @@ TopDownSlotOP:
 			' Temperatures always pass through Celsius. For example, 212 deg_f becomes 100 deg_c,
 			' then 373.15 deg_k.
 			Dim GetIntrUVA_C As Double
-			If Int_Unit = "deg_f" Then
-				GetIntrUVA_C = InitialVal.Value - 32
+			If IntUnit = "deg_f" Then
+				GetIntrUVA_C = InitialIncarnation.Value - 32
 				GetIntrUVA_C = GetIntrUVA_C / 1.8
-			ElseIf Int_Unit = "deg_c" Then
-				GetIntrUVA_C = InitialVal.Value
-			ElseIf Int_Unit = "deg_k" Then
-				GetIntrUVA_C = InitialVal.Value - 273.15
+			ElseIf IntUnit = "deg_c" Then
+				GetIntrUVA_C = InitialIncarnation.Value
+			ElseIf IntUnit = "deg_k" Then
+				GetIntrUVA_C = InitialIncarnation.Value - 273.15
 			End If
 
 			Dim GetConUVA_C As Double
-			If Con_Unit = "deg_f" Then
+			If ConUnit = "deg_f" Then
 				GetConUVA_C = GetIntrUVA_C * 1.8
 				GetConUVA_C = GetConUVA_C + 32
-			ElseIf Con_Unit = "deg_c" Then
+			ElseIf ConUnit = "deg_c" Then
 				GetConUVA_C = GetIntrUVA_C
-			ElseIf Con_Unit = "deg_k" Then
+			ElseIf ConUnit = "deg_k" Then
 				GetConUVA_C = GetIntrUVA_C + 273.15
 			End If
 			GetFinalVal = GetConUVA_C
@@ -252,8 +252,10 @@ TopDownSlotOP:
 		Dim Health As String = Nothing
 		Dim BMI_Val As Double = 0
 
-		Int_Val = Convert(SPC_BMI_InitialVal, Int_Unit, "kg")
-		Con_Val = Convert(SPC_BMI_InitialVal2, Con_Unit, "m")
+		' Taken from the factor table, not from Convert, whose result is rounded to the display's
+		' decimal places.
+		Int_Val = SPC_BMI_InitialVal.Value * UC20CA.Item("mg-" & Int_Unit) / UC20CA.Item("mg-kg")
+		Con_Val = SPC_BMI_InitialVal2.Value * UC20CA.Item("mm-" & Con_Unit) / UC20CA.Item("mm-m")
 
 		' The height in metres is squared. For 70 kg and 1.75 m: 70 / 3.0625 ≈ 22.9, which falls
 		' in "Desirable".
@@ -330,10 +332,9 @@ TopDownSlotOP:
 					Return False
 				Case Else
 					For I As Integer = 1 To QC_Ovr
-						' A missing value makes ToString throw here, and the Catch then reports
-						' False.
-						Dim RegVal_Int As String = Registry.GetValue(QC_SlotSTR, ("Int_Unit_" & I), Nothing).ToString.ToLower
-						Dim RegVal_Con As String = Registry.GetValue(QC_SlotSTR, "Con_Unit_" & I, Nothing).ToString.ToLower
+						' A missing value, a gap in the slots, reads as an empty string.
+						Dim RegVal_Int As String = System.Convert.ToString(Registry.GetValue(QC_SlotSTR, ("Int_Unit_" & I), Nothing)).ToLower
+						Dim RegVal_Con As String = System.Convert.ToString(Registry.GetValue(QC_SlotSTR, "Con_Unit_" & I, Nothing)).ToLower
 						If ((RegVal_Int = IntUnit.ToLower) And (RegVal_Con = ConUnit.ToLower)) Then
 							Import_IsQCS = True
 							Return Import_IsQCS
@@ -359,11 +360,11 @@ TopDownSlotOP:
 				If Not .ContainsKey("mg-g") Then .Add("mg-g", 1000)
 				If Not .ContainsKey("mg-kg") Then .Add("mg-kg", 10 ^ 6)
 				If Not .ContainsKey("mg-tonne") Then .Add("mg-tonne", 10 ^ 9)
-				If Not .ContainsKey("mg-oz") Then .Add("mg-oz", 28352.707683583783)
-				If Not .ContainsKey("mg-lb") Then .Add("mg-lb", 448000)
-				If Not .ContainsKey("mg-ton_short") Then .Add("mg-ton_short", 9 * 10 ^ 8)
-				If Not .ContainsKey("mg-ton_long") Then .Add("mg-ton_long", 1.016 * 10 ^ 9)
-				If Not .ContainsKey("mg-st") Then .Add("mg-st", 6350291.8)
+				If Not .ContainsKey("mg-oz") Then .Add("mg-oz", 28349.523125)
+				If Not .ContainsKey("mg-lb") Then .Add("mg-lb", 453592.37)
+				If Not .ContainsKey("mg-ton_short") Then .Add("mg-ton_short", 907184740)
+				If Not .ContainsKey("mg-ton_long") Then .Add("mg-ton_long", 1016046908.8)
+				If Not .ContainsKey("mg-st") Then .Add("mg-st", 6350293.18)
 				If Not .ContainsKey("ml-ml") Then .Add("ml-ml", 1)
 				If Not .ContainsKey("ml-l") Then .Add("ml-l", 1000)
 				If Not .ContainsKey("ml-tsp") Then .Add("ml-tsp", 5)

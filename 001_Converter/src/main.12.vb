@@ -66,6 +66,7 @@ CheckA:     For I = 0 To SPC_Cooking_IngredientTXT.Items.Count - 1 'check for du
                         PresetMode_Text(ErrorMSG, 2, )
                         .SelectedIndex = I
                         Control_ValueChanged(SPC_Cooking_IngredientTXT, New System.EventArgs)
+                        If SPC_Cooking_IngredIndx > 0 And SPC_Cooking_IngredQuan(SPC_Cooking_IngredIndx) = 0 Then SPC_Cooking_IngredIndx -= 1
                         Return
                     End If
                 End With

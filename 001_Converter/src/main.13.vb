@@ -182,6 +182,7 @@ Partial Public Class main
         End If
         Exit Sub
 OnError:
+        PresetMode_Text("52", 3, "Quick-Conversion Slot Not Saved")
         Exit Sub
     End Sub
 
@@ -200,7 +201,7 @@ OnError:
         'Parse Import_Xml
         With Import_XML.Root
             'Validate ProductName and Verison
-            If Me.ProductName = .Element("Meta").Element("App").Value.ToString And Me.ProductVersion >= .Element("Meta").Element("Min_Ver").Value.ToString Then
+            If Me.ProductName = .Element("Meta").Element("App").Value.ToString And New Version(Me.ProductVersion) >= New Version(.Element("Meta").Element("Min_Ver").Value.ToString) Then
                 'Group Spec Selected by User
                 Spec_Element = .Element(Spec)
                 Spec_Val(0) = Spec_Element.Element("Con_Unit").Value
@@ -318,6 +319,7 @@ onerror:
 
         Exit Sub
 OnError:
+        PresetMode_Text("60", 3, "Recipe Not Saved")
         Exit Sub
     End Sub
 
@@ -419,6 +421,7 @@ OnError:
         End With
         Exit Sub
 OnError:
+        PresetMode_Text("61", 3, "Invalid Recipe")
         Exit Sub
     End Sub
 

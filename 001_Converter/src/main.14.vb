@@ -33,7 +33,9 @@ Partial Public Class main
         Sub_Node = Nothing
 ExitSub:
         ReInitiate(Nothing)
+        Exit Sub
 EndSub:
+        PresetMode_Text("71", 3, "Invalid Profile")
     End Sub
 
     Public Shared Sub Export_PRO(ByVal MinVersion_Val As String)
@@ -116,10 +118,12 @@ EndSub:
         End With
         If Not FileDialog.ShowDialog() = DialogResult.OK Then Exit Sub
         File.WriteAllText(FileDialog.FileName, EF_Encrypt_1000(xDoc.ToString, EPF_EncryptPASS_1000, EPF_EncryptSALT_1000, 128) & "_" & TypeVersion_Val.ToString)
+        Exit Sub
 
 ExitSub:
 
 EndSub:
+        PresetMode_Text("70", 3, "Profile Not Saved")
     End Sub
 #End Region
 #End Region
@@ -150,7 +154,7 @@ EndSub:
             REM This Pelronor App Check
             If Me.ProductName = .Element("Meta").Element("App").Value.ToString Then
                 REM Version Check (Forward Preference Support)
-                If Not Me.ProductVersion >= .Element("Meta").Element("Min_Ver").Value.ToString Then
+                If Not New Version(Me.ProductVersion) >= New Version(.Element("Meta").Element("Min_Ver").Value.ToString) Then
                     Select Case .Element("Meta").Element("Type").Value.ToString.ToLower
                         Case "qcs" : PresetMode_Text("53", 3, "Unsupported Version")
                         Case "rcp" : PresetMode_Text("63", 3, "Unsupported Version")
@@ -240,7 +244,7 @@ EndSub:
             Registry.SetValue(UC_QCSKey, "Thumb_" & iRCP, System.Convert.FromBase64String(Import_Details(7)), RegistryValueKind.Binary)
             Get_QCSlots(0)
         Catch ex As Exception
-
+            PresetMode_Text("51", 3, "Invalid Quick-Conversion Slot")
         End Try
 
     End Sub

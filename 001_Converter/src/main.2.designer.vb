@@ -22,6 +22,7 @@ Partial Class main
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(main))
         Me.First_Combo = New System.Windows.Forms.ComboBox()
         Me.ConvertLabel = New System.Windows.Forms.Label()
@@ -31,7 +32,7 @@ Partial Class main
         Me.Second_Txt_Value = New System.Windows.Forms.TextBox()
         Me.InformationLabel = New System.Windows.Forms.Label()
         Me.Second_Combo = New System.Windows.Forms.ComboBox()
-        Me.EConverTip = New System.Windows.Forms.ToolTip()
+        Me.EConverTip = New System.Windows.Forms.ToolTip(Me.components)
         Me.CopyBTN = New System.Windows.Forms.Button()
         Me.RequestLabel = New System.Windows.Forms.Label()
         Me.ClearBTN = New System.Windows.Forms.Button()

@@ -16,7 +16,7 @@ Partial Public Class main
     ''' missing. If the HKLM Pelronor key itself is absent, it returns Nothing. These initializers
     ''' run before the constructor body.
     ''' </summary>
-    Friend CoreSTR As String = Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Pelronor", "CoreSTR", "C:\Program Files\Pelronor\Launcher\")
+    Friend CoreSTR As String = If(Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Pelronor", "CoreSTR", Nothing), "C:\Program Files\Pelronor\Launcher\")
     Dim InstallSTR As String = Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Pelronor", "InstallSTR", "C:\Program Files\Pelronor\")
     Dim Config_CUSTR As String = "Software\Pelronor\Unit Converter\Config"
     Dim QC_SlotCUSTR As String = "Software\Pelronor\Unit Converter\Quick_Convert"
@@ -262,7 +262,7 @@ Partial Public Class main
 
         'Add any initialization after the InitializeComponent() call.
         'Load extra references
-        Registry.CurrentUser.CreateSubKey("Software\Pelronor\Unit Converter\Quick_Convert")  'create a subkey for first run
+        Registry.CurrentUser.CreateSubKey("Software\Pelronor\Unit Converter\Quick_Convert").Close()  'create a subkey for first run
         Call Load_Conversion()                                                              'call all unit value
         Call Initiate_Global()                                                              'initiate core conversion parameter
         Call Initiate_Selection()                                                           'call selection gadget
@@ -272,7 +272,7 @@ Partial Public Class main
         AddHandler Me.KeyDown, AddressOf main_KeyDown                                       'key inputs
 
         ' LoadFrom sits outside any Try, so a missing or unloadable Cypher.dll throws here and the
-        ' form is never created. If CoreSTR is Nothing, the path reduces to "\Cypher.dll".
+        ' form is never created.
         Dim asmReader As System.Reflection.Assembly = System.Reflection.Assembly.LoadFrom(CoreSTR & "\Cypher.dll")
         ' GetType returns Nothing when the type name does not match. The InvokeMember calls below
         ' would then throw.

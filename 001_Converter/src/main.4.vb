@@ -172,7 +172,7 @@ Partial Public Class main
             ' This creates the key under HKEY_CURRENT_USER if it is absent, or opens it if it
             ' exists. Config_CUSTR must be set before this runs. A null path throws and ends the
             ' method through the Catch.
-            Registry.CurrentUser.CreateSubKey(Config_CUSTR, RegistryKeyPermissionCheck.ReadWriteSubTree)
+            Registry.CurrentUser.CreateSubKey(Config_CUSTR, RegistryKeyPermissionCheck.ReadWriteSubTree).Close()
             Dim m_Assembly As Assembly
             Dim m_Type As Type
             ' The helper library is loaded from the folder in CoreSTR and its type is found by the

@@ -450,10 +450,9 @@ Init:
 
 Jump:
 
-        ' And binds tighter than Or, so this is true when IntStr starts with ml, when ConStr
-        ' starts with mg, or when IntStr starts with mg and ConStr starts with ml. Any other pair
-        ' of different categories falls back to Init and hides the density button.
-        If IntStr.StartsWith("ml") Or IntStr.StartsWith("mg") And ConStr.StartsWith("ml") Or ConStr.StartsWith("mg") Then
+        ' True for a volume and a mass, either way round. Any other pair of different categories
+        ' falls back to Init and hides the density button.
+        If (IntStr.StartsWith("ml") And ConStr.StartsWith("mg")) Or (IntStr.StartsWith("mg") And ConStr.StartsWith("ml")) Then
             DensityBTN.Visible = True
             DensityBTN.Enabled = True
         Else

@@ -67,7 +67,7 @@ Partial Public Class main
             .Minimum = InitialVal.Minimum
             .Maximum = InitialVal.Maximum
             .ThousandsSeparator = DS_Boo
-            .Text = Value
+            .Value = Value
         End With
         Return UC20DS_NUD.Text
     End Function
@@ -214,7 +214,7 @@ Partial Public Class main
         If sender.Name = "InitialVal" Then Exit Sub
         If sender Is SPC_Cooking_Recipe_DescTXT Then
             With SPC_Cooking_Recipe_DescTXT
-                If .Text.ToLower <> vbNullString Or .Text.ToLower <> "enter recipe description" Then SPC_Cooking_Recipe_Desc = .Text
+                If .Text.ToLower <> vbNullString And .Text.ToLower <> "enter recipe description" Then SPC_Cooking_Recipe_Desc = .Text
             End With
         ElseIf sender Is SPC_Cooking_IngredientTXT Then
             With SPC_Cooking_IngredientTXT

@@ -83,6 +83,14 @@ Public Class CookingTests
         Names.SelectedIndex = 3
         Window.Click(Form, Window.Find(Form, "SPC_Cooking_Option_ResetBTN"))
         Assert.Equal({"Ingredient Name", "Flour", "Milk"}, Names.Items.Cast(Of String))
+        ' Neither the deleted nor a rejected duplicate leaves a gap: Salt is found where the list shows it.
+        Dialogs.Answer(Form, "OK_Button")
+        Add("flour", "50")
+        Names.SelectedIndex = 0
+        Add("Salt", "5")
+        Names.SelectedIndex = 3
+        Assert.Equal(5D, Box("SPC_Cooking_InitialVal").Value)
+        Window.Click(Form, Window.Find(Form, "SPC_Cooking_Option_ResetBTN"))
         ' Convert the amount being entered from g to kg.
         User.Type(Box("SPC_Cooking_InitialVal"), "250")
         Window.Click(Form, Window.Find(Form, "SPC_Cooking_Option_ConvertBTN"))
@@ -165,6 +173,11 @@ Public Class CookingTests
         Dim Xml = XDocument.Parse(Converter.UC20_Module.EF_Decrypt_1000(Saved.Remove(Saved.LastIndexOf("_")), Pass, Salt))
         Assert.Equal("RCP", Xml.Root.Element("Meta").Element("Type").Value)
         Assert.Equal({"Pancakes", "4", "Flour", "125", "g"}, {"RCP_Name", "RCP_Serve", "Ingred_Name_0", "Ingred_Qty_0", "Ingred_Unit_0"}.Select(Function(N) Xml.Root.Element("Spec_0").Element(N).Value))
+        ' A file that cannot be written is reported.
+        Dialogs.Answer(Form, "Save", IO.Path.Combine(Folder, "missing", "Pancakes.epf"))
+        Dialogs.Answer(Form, "OK_Button", After:=1500)
+        Window.Click(Form, Window.Find(Form, "SPC_Cooking_Option_SaveBTN"))
+        Assert.Contains("Error Code: #60 - Recipe Not Saved", Dialogs.Shown)
     End Sub
 
     <Fact>

@@ -80,6 +80,11 @@ Public Class EpfTests
         Form.Read_EPF(File)
         Assert.Contains("Quick-Conversion Slot Already Present", Dialogs.Shown)
         Assert.Null(Registry.GetValue(Key, "Int_Unit_4", Nothing))
+        ' A file that cannot be written is reported.
+        Dialogs.Answer(Form, "Save", IO.Path.Combine(Folder, "missing", "slots.epf"))
+        Dialogs.Answer(Form, "OK_Button", After:=1500)
+        Converter.main.Export_QCS({1, 2}, "2.5.0.0")
+        Assert.Contains("Error Code: #52 - Quick-Conversion Slot Not Saved", Dialogs.Shown)
     End Sub
 
     <Fact>
@@ -126,6 +131,12 @@ Public Class EpfTests
         Assert.Equal(192, Form.ClientSize.Height)
         Assert.Equal({"Soup", "2"}, {Window.Find(Form, "SPC_Cooking_Recipe_NameTXT").Text, Window.Find(Form, "SPC_Cooking_Recipe_ServeNUD").Text})
         Assert.Contains("Water", DirectCast(Window.Find(Form, "SPC_Cooking_Recipe_IngredientTXT"), DomainUpDown).Items.Cast(Of String))
+        ' A recipe that does not read through, here its servings, is reported.
+        Dialogs.Answer(Form, "Import")
+        Dialogs.Answer(Form, "OK_Button", After:=1500)
+        Form.Read_EPF(Epf("serves.epf", "<Root><Meta><App>Unit Converter</App><Ver>2.5.0.0</Ver><Min_Ver>2.5.0.0</Min_Ver><Type>RCP</Type><Type_Ver>1000</Type_Ver></Meta>" &
+                      "<Spec_0><RCP_Name>Soup</RCP_Name><RCP_Desc>Hot</RCP_Desc><RCP_Serve>two</RCP_Serve></Spec_0></Root>"))
+        Assert.Contains("Error Code: #61 - Invalid Recipe", Dialogs.Shown)
     End Sub
 
     Private Function Profile(ByVal App As String, ByVal MinVer As String) As String
@@ -140,6 +151,11 @@ Public Class EpfTests
         Form.Read_EPF(Epf("other.epf", Profile("Launcher", "1.0.0.0")))
         Dialogs.Answer(Form, "OK_Button")
         Form.Read_EPF(Epf("newer.epf", Profile("Unit Converter", "9.0.0.0")))
+        Assert.Contains("Error Code: #73 - Unsupported Version", Dialogs.Shown)
+        ' Versions compare by their numbers, not as text (Cancel also closes an import offer).
+        Dialogs.Shown = Nothing
+        Dialogs.Answer(Form, "Cancel")
+        Form.Read_EPF(Epf("newest.epf", Profile("Unit Converter", "10.0.0.0")))
         Assert.Contains("Error Code: #73 - Unsupported Version", Dialogs.Shown)
         IO.File.WriteAllText(IO.Path.Combine(Folder, "damaged.epf"), "not a file_1000")
         Form.Read_EPF(IO.Path.Combine(Folder, "damaged.epf"))
