@@ -139,6 +139,9 @@ Public Class CypherTests
         Assert.False(Registry_.GetMethod("KeyExists").Invoke(Nothing, {"Software\Pelronor", "No Such Key"}))
         Assert.True(Registry_.GetMethod("ValueExists").Invoke(Nothing, {"Software\Pelronor\Cypher Tests", "Set"}))
         Assert.False(Registry_.GetMethod("ValueExists").Invoke(Nothing, {"Software\Pelronor\Cypher Tests", "Unset"}))
+        ' A program with no advert address gets none written.
+        Shared_("AdURL", "Cypher Tests")
+        Assert.False(Registry_.GetMethod("ValueExists").Invoke(Nothing, {"Software\Pelronor\Cypher Tests", "AdURL"}))
     End Sub
 
     <Fact>
@@ -165,6 +168,7 @@ Public Class CypherTests
         Dim Back As Bitmap = Shared_("GetImageFromByteArray", Shared_("GetByteArrayFromImage", Picture))
         Assert.Equal(Picture.GetPixel(1, 1), Back.GetPixel(1, 1))
         Assert.NotNull(Shared_("GetIcon", "Missing", "Ico1"))
+        Assert.Null(Shared_("GetIcon", "Missing", Nothing))
         Assert.False(Shared_("ProcessesRunning", "no-such-program"))
         Assert.True(Shared_("ProcessesRunning", Process.GetCurrentProcess.ProcessName))
     End Sub
