@@ -104,7 +104,7 @@ namespace EFH
                 {
 
 
-                        string AryResult = null;
+                        string EncryptedSTR = null;
 
                         string DateSTR = DateTime.Now.ToString();
                         DateSTR = DateSTR.Replace("/", "");
@@ -116,14 +116,14 @@ namespace EFH
 
                         if (CmdArg.EndsWith(".epf") == true)
                         {
-                            AryResult = EF_Encrypt_1000(File.ReadAllText(CmdArg), EPF_EncryptPASS_1000, EPF_EncryptSALT_1000);
+                            EncryptedSTR = EF_Encrypt_1000(File.ReadAllText(CmdArg), EPF_EncryptPASS_1000, EPF_EncryptSALT_1000);
                         }
                         else if (CmdArg.EndsWith(".etf") == true)
                         {
-                            AryResult = EF_Encrypt_1000(File.ReadAllText(CmdArg), ETF_EncryptPASS_1000, ETF_EncryptSALT_1000);
+                            EncryptedSTR = EF_Encrypt_1000(File.ReadAllText(CmdArg), ETF_EncryptPASS_1000, ETF_EncryptSALT_1000);
                         }
 
-                        if (AryResult != null)
+                        if (EncryptedSTR != null)
                         {
                             if (args.Length >= 3)
                             {
@@ -131,7 +131,7 @@ namespace EFH
                                 {
                                     try
                                     {
-                                        AryResult = AryResult + "_" + args[2].Substring(1);
+                                        EncryptedSTR = EncryptedSTR + "_" + args[2].Substring(1);
                                     }
                                     catch (Exception)
                                     {
@@ -141,13 +141,13 @@ namespace EFH
                             }
 
 
-                            File.WriteAllText(CmdArg, AryResult);
+                            File.WriteAllText(CmdArg, EncryptedSTR);
                             
                             Application.Exit();
                             return;
                         }
                 }
-                else if (args.Length >= 3 && args[0].ToString().ToLower().StartsWith("download[") == true)
+                else if (args.Length >= 3 && args[0].ToLower().StartsWith("download[") == true)
                 {
                     string FileName = args[0].Replace("download[", "");
                     FileName = FileName.Replace("]", "");
@@ -191,7 +191,7 @@ namespace EFH
 
                                 if (Convert.ToBoolean(global_args[1]))
                                 {
-                                    Process.Start(Registry.GetValue(@HKLM_La, global_args[2], null).ToString());
+                                    Process.Start(Registry.GetValue(HKLM_La, global_args[2], null).ToString());
                                 }
                             }
                             catch (Exception ex)
@@ -238,19 +238,16 @@ namespace EFH
 
 
 
-                            TextReader tr = new StringReader(FileSTR);
-
-
-
                             int FileVer = GetEFVersion(FileSTR);
-                            if (FileVer != 0 && FileVer == 1000)                            {
-                                tr = new StringReader(EF_Decrypt_1000(FileSTR.Remove(FileSTR.LastIndexOf("_")), EPF_EncryptPASS_1000, EPF_EncryptSALT_1000));
+                            if (FileVer == 1000)
+                            {
+                                TextReader tr = new StringReader(EF_Decrypt_1000(FileSTR.Remove(FileSTR.LastIndexOf("_")), EPF_EncryptPASS_1000, EPF_EncryptSALT_1000));
 
 
                                 XDocument doc = XDocument.Load(tr);
 
 
-                                App_Val = doc.Root.Element("Meta").Element("App").Value.ToString();
+                                App_Val = doc.Root.Element("Meta").Element("App").Value;
 
                                 Ver_Val = Convert.ToInt32(doc.Root.Element("Meta").Element("Ver").Value.Replace(".", ""));
 
@@ -262,7 +259,7 @@ namespace EFH
                                     if (ValName == App_Val)
                                     {
                                         App_Loc = Registry.GetValue(HKLM_La, ValName, null).ToString();
-                                        App_Ver = Convert.ToInt32(FileVersionInfo.GetVersionInfo(Registry.GetValue(HKLM_La, ValName, null).ToString()).ProductVersion.Replace(".", ""));
+                                        App_Ver = Convert.ToInt32(FileVersionInfo.GetVersionInfo(App_Loc).ProductVersion.Replace(".", ""));
 
                                         break;
                                     }
@@ -371,7 +368,7 @@ namespace EFH
 
                     if (Convert.ToBoolean(global_args[1]))
                     {
-                        Process.Start(Registry.GetValue(@HKLM_La, global_args[2], null).ToString());
+                        Process.Start(Registry.GetValue(HKLM_La, global_args[2], null).ToString());
                     }
 
                 }
@@ -429,14 +426,14 @@ namespace EFH
 
 
 
-        static String EF_Decrypt_1000(String PlainText, String Password, String Salt, int KeySizeINT = 128)
+        static String EF_Decrypt_1000(String CypherText, String Password, String Salt, int KeySizeINT = 128)
         {
 
             Assembly assemb = Assembly.LoadFrom(CypherSTR);
             Type type = assemb.GetType("Cypher.Pelronor.Functions.Encryption");
             object obj;
 
-            obj = type.InvokeMember("EF_Decrypt_1000", BindingFlags.InvokeMethod | BindingFlags.Default, System.Type.DefaultBinder, "", new object[] { PlainText, Password, Salt, KeySizeINT });
+            obj = type.InvokeMember("EF_Decrypt_1000", BindingFlags.InvokeMethod | BindingFlags.Default, System.Type.DefaultBinder, "", new object[] { CypherText, Password, Salt, KeySizeINT });
 
             return obj.ToString();
         }
@@ -474,7 +471,7 @@ namespace EFH
 
                 try
                 {
-                    Process p = Process.Start(startInfo);
+                    Process.Start(startInfo);
                 }
                 catch (System.Exception)
                 {
@@ -600,12 +597,12 @@ namespace EFH
             IntPtr hWin = new IntPtr();
 
 
-            Process[] workerProcesses = Process.GetProcesses();
+            Process[] processes = Process.GetProcesses();
 
 
-            foreach (Process process in workerProcesses)
+            foreach (Process process in processes)
             {
-                Console.WriteLine(process.ProcessName); // list the name of the worker process
+                Console.WriteLine(process.ProcessName); // list the name of each process
 
                 if (process.ProcessName == app_nm)
                 {
@@ -623,14 +620,13 @@ namespace EFH
             {
                 if (msg.Length > 0)
                 {
-                    string stringData = msg;
                     CopyData copyData = new CopyData();
-                    byte[] sarEncoded = Encoding.Unicode.GetBytes(stringData);
-                    GCHandle gch = GCHandle.Alloc(sarEncoded, GCHandleType.Pinned);
+                    byte[] encoded = Encoding.Unicode.GetBytes(msg);
+                    GCHandle gch = GCHandle.Alloc(encoded, GCHandleType.Pinned);
                     try
                     {
-                        copyData.dwData = new IntPtr(stringData.Length);
-                        copyData.cbData = sarEncoded.Length;
+                        copyData.dwData = new IntPtr(msg.Length);
+                        copyData.cbData = encoded.Length;
                         copyData.lpData = gch.AddrOfPinnedObject();
 
                         SendMessage(hWin, WM_COPYDATA, IntPtr.Zero, ref copyData);
