@@ -7,9 +7,9 @@ Public Class Windows_Registry
         On Error Resume Next
         Dim SubKeyNames() As String = Registry.CurrentUser.OpenSubKey(Loc).GetSubKeyNames()
 
-        For Each SubKeyName2 In SubKeyNames
+        For Each KeyName In SubKeyNames
             ' Key names are compared as the registry compares them, without regard to case.
-            If String.Equals(SubKeyName2, SubKeyName, StringComparison.OrdinalIgnoreCase) Then
+            If String.Equals(KeyName, SubKeyName, StringComparison.OrdinalIgnoreCase) Then
                 KeyExists = True
             End If
         Next
@@ -18,9 +18,9 @@ Public Class Windows_Registry
 
     Public Shared Function ValueExists(ByVal Loc As String, ByVal Val As String) As Boolean
         On Error Resume Next
-        Dim SubKeyNames() As String = Registry.CurrentUser.OpenSubKey(Loc).GetValueNames
-        For Each SubKeyName2 In SubKeyNames
-            If SubKeyName2 = Val Then
+        Dim ValueNames() As String = Registry.CurrentUser.OpenSubKey(Loc).GetValueNames
+        For Each ValueName In ValueNames
+            If ValueName = Val Then
                 If Registry.CurrentUser.OpenSubKey(Loc).GetValue(Val, Nothing) Is Nothing Then
                     ValueExists = False
                 Else
