@@ -217,7 +217,7 @@ Partial Public Class Cypher
     ''' </summary>
     Public Shared Function SetImageOpacity(ByVal imgPic As Image, ByVal imgOpac As Double) As Image
         Dim bmp As New Bitmap(imgPic.Width, imgPic.Height) 'Initialize a new instance of the bitmap
-        Dim graphics__1 As Graphics = Graphics.FromImage(bmp) 'Initialize a new instance of the graphics class from the bitmap
+        Dim imgGraphics As Graphics = Graphics.FromImage(bmp) 'Initialize a new instance of the graphics class from the bitmap
 
         Dim colormatrix As New System.Drawing.Imaging.ColorMatrix 'Initialize a new instance of the color matrix
         Dim imgAttribute As New System.Drawing.Imaging.ImageAttributes 'Initialize a new instance of the image attributes
@@ -225,8 +225,8 @@ Partial Public Class Cypher
         colormatrix.Matrix33 = imgOpac 'Apply the given opacity to the color matrix
         imgAttribute.SetColorMatrix(colormatrix, Imaging.ColorMatrixFlag.[Default], Imaging.ColorAdjustType.Bitmap) 'Set the given color matrix
 
-        graphics__1.DrawImage(imgPic, New Rectangle(0, 0, bmp.Width, bmp.Height), 0, 0, imgPic.Width, imgPic.Height, GraphicsUnit.Pixel, imgAttribute) 'Set the image opacity of the image using the given color matrix
-        graphics__1.Dispose() 'Dispose the instance of the graphics class
+        imgGraphics.DrawImage(imgPic, New Rectangle(0, 0, bmp.Width, bmp.Height), 0, 0, imgPic.Width, imgPic.Height, GraphicsUnit.Pixel, imgAttribute) 'Set the image opacity of the image using the given color matrix
+        imgGraphics.Dispose() 'Dispose the instance of the graphics class
         imgAttribute.Dispose() 'Dispose the instance of the image attributes
         Return bmp 'Return the changed bitmap and image
     End Function
@@ -264,7 +264,7 @@ Partial Public Class Cypher
         Dialog.DI_Delegate.BeginInvoke(Nothing, Nothing)
         Dim strReturnVal As String = Nothing
 
-        Dim WR_DG As Stream = Nothing
+        Dim AdvertStream As Stream = Nothing
 
         If My.Computer.Network.IsAvailable Then
             ' From here any download error jumps to the embedded list, so a server failure falls
@@ -280,7 +280,7 @@ Partial Public Class Cypher
             ' 1000, then the file name.
             Dim strDownloadPayloadUri As String = PelronorBTN_Website & "wh/" & strApplication & "/" & strVersion & "/" & strFileName
             Dim clWebClientControl As New WebClient
-            WR_DG = New MemoryStream(clWebClientControl.DownloadData(strDownloadPayloadUri))
+            AdvertStream = New MemoryStream(clWebClientControl.DownloadData(strDownloadPayloadUri))
 
             clWebClientControl.Dispose()
 
@@ -289,16 +289,16 @@ Offline_Service:
             Dim asm As Assembly = System.Reflection.Assembly.LoadFrom(Application.ExecutablePath)
             ' The resource name is the product name plus ".offline_adverts.txt", so the product
             ' name must match the project's root namespace.
-            WR_DG = asm.GetManifestResourceStream(Application.ProductName & ".offline_adverts.txt")
+            AdvertStream = asm.GetManifestResourceStream(Application.ProductName & ".offline_adverts.txt")
 
         End If
 
-        Dim MD_Reader As New StreamReader(WR_DG)
+        Dim AdvertReader As New StreamReader(AdvertStream)
 
         Dim currentRow As String()
         Dim delim As String = "|"
 
-        Using MyReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(MD_Reader)
+        Using MyReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(AdvertReader)
             MyReader.SetDelimiters(delim)
 
             ' Each row overwrites AdvertOne_URL, so only the last pipe-separated row is kept; an
@@ -345,13 +345,8 @@ Offline_Service:
         If FileIO.FileSystem.FileExists(MfAppSTR & "\Resources\" & Icon & ".ico") Then
             retValue = System.Drawing.Icon.ExtractAssociatedIcon(MfAppSTR & "Resources\" & Icon & ".ico")
         Else
-            Dim ThisAsm As Assembly
-            Dim MF_Type As Type = Nothing
-            ThisAsm = Nothing
-            Dim MF_Path As String = Nothing
-            MF_Path = MfAppSTR & "Cypher.dll"
-            ThisAsm = [Assembly].LoadFrom(MF_Path)
-            MF_Type = ThisAsm.GetType("Cypher.My.Resources.Resources")
+            Dim ThisAsm As Assembly = [Assembly].LoadFrom(MfAppSTR & "Cypher.dll")
+            Dim MF_Type As Type = ThisAsm.GetType("Cypher.My.Resources.Resources")
             retValue = MF_Type.InvokeMember(Icon, Reflection.BindingFlags.GetProperty, Nothing, "", Nothing)
         End If
         Return retValue

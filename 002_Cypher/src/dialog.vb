@@ -466,11 +466,9 @@ Partial Public Class dialog
         MsgIconPIC.MaximumSize = New Size(95, 246)
         MsgIconPIC.Height = MsgLB.Height
         MaximumSize = New Size(339, 246)
-        Dim t As Integer
         ' Labels taller than one block get 10 px of padding, and the icon column grows to match.
         If MsgLB.Height > 68 Then
             MsgLB.Height += 10
-            t = MsgLB.Height + 62
             MsgIconPIC.Height = MsgLB.Height
         End If
         ' Example: a label 70 high and a button panel 32 high give a client height of 70 + 4 + 32
@@ -905,55 +903,53 @@ Partial Public Class dialog
             Advert_OneCT As String = Nothing, _
             WH11_1CT As String = Nothing, _
             WH11_2CT As String = Nothing
-        Dim TFNP As String = CultureInfo.CurrentUICulture.TwoLetterISOLanguageName.ToLower
-        Dim TLFN As String = RegionInfo.CurrentRegion.ThreeLetterWindowsRegionName.ToLower
-        Dim SP1 As String = Application.ProductName.ToLower
-        Dim FCV As String = Application.ProductVersion.Replace(".", "")
-        Advert_OneGIF = SP1 & "_" & FCV & "_en_gen_" & CStr(Advert_OneVal_Next) & ".gif"
-        WH11_1CT = SP1 & "_" & FCV & "_en_gen_" & CStr(WH11_1_Val_Next) & ".gif"
+        Dim ProductSTR As String = Application.ProductName.ToLower
+        Dim VersionSTR As String = Application.ProductVersion.Replace(".", "")
+        Advert_OneGIF = ProductSTR & "_" & VersionSTR & "_en_gen_" & CStr(Advert_OneVal_Next) & ".gif"
+        WH11_1CT = ProductSTR & "_" & VersionSTR & "_en_gen_" & CStr(WH11_1_Val_Next) & ".gif"
         ' WH11_2 images carry an extra "_1_" segment and go into their own cache, Advert_Spec_1.
-        WH11_2CT = SP1 & "_" & FCV & "_en_gen_1_" & CStr(WH11_2_Val_Next) & ".gif"
+        WH11_2CT = ProductSTR & "_" & VersionSTR & "_en_gen_1_" & CStr(WH11_2_Val_Next) & ".gif"
         If My.Computer.Network.IsAvailable = True Then
             On Error GoTo L0
             ' The download folder is the site root plus /wh/, the lower-case product name and the
             ' version digits.
-            Advert_OneCT = PelronorBTN_Website & "/wh/" & SP1 & "/" & FCV & "/"
+            Advert_OneCT = PelronorBTN_Website & "/wh/" & ProductSTR & "/" & VersionSTR & "/"
             If WDialog.WebwareAd.Enabled = True And Advert_One.ContainsKey(Advert_OneVal_Next) = False Then
                 On Error GoTo L2
                 If Advert_One.ContainsKey(Advert_OneVal_Next) = False Then
-                    Dim WCA As New WebClient
-                    Dim BIS As Stream = New IO.MemoryStream(WCA.DownloadData(Advert_OneCT & Advert_OneGIF))
-                    If BIS Is Stream.Null = True Then
+                    Dim Client As New WebClient
+                    Dim ImageStream As Stream = New IO.MemoryStream(Client.DownloadData(Advert_OneCT & Advert_OneGIF))
+                    If ImageStream Is Stream.Null = True Then
                         GoTo L2
                     Else
-                        Advert_One.Add(Advert_OneVal_Next, New Bitmap(BIS))
-                        BIS.Close()
+                        Advert_One.Add(Advert_OneVal_Next, New Bitmap(ImageStream))
+                        ImageStream.Close()
                     End If
                 End If
             End If
             If WH11_1_TMR.Enabled = True And Advert_One.ContainsKey(WH11_1_Val_Next) = False Then
                 On Error GoTo L6
                 If Advert_One.ContainsKey(WH11_1_Val_Next) = False Then
-                    Dim WCA As New WebClient
-                    Dim BIS As Stream = New IO.MemoryStream(WCA.DownloadData(Advert_OneCT & WH11_1CT))
-                    If BIS Is Stream.Null = True Then
+                    Dim Client As New WebClient
+                    Dim ImageStream As Stream = New IO.MemoryStream(Client.DownloadData(Advert_OneCT & WH11_1CT))
+                    If ImageStream Is Stream.Null = True Then
                         GoTo L6
                     Else
-                        Advert_One.Add(WH11_1_Val_Next, New Bitmap(BIS))
-                        BIS.Close()
+                        Advert_One.Add(WH11_1_Val_Next, New Bitmap(ImageStream))
+                        ImageStream.Close()
                     End If
                 End If
             End If
             If WH11_2_TMR.Enabled = True And Advert_Spec_1.ContainsKey(WH11_2_Val_Next) = False Then
                 On Error GoTo L10
                 If Advert_Spec_1.ContainsKey(WH11_2_Val_Next) = False Then
-                    Dim WCA As New WebClient
-                    Dim BIS As Stream = New IO.MemoryStream(WCA.DownloadData(Advert_OneCT & WH11_2CT))
-                    If BIS Is Stream.Null = True Then
+                    Dim Client As New WebClient
+                    Dim ImageStream As Stream = New IO.MemoryStream(Client.DownloadData(Advert_OneCT & WH11_2CT))
+                    If ImageStream Is Stream.Null = True Then
                         GoTo L10
                     Else
-                        Advert_Spec_1.Add(WH11_2_Val_Next, New Bitmap(BIS))
-                        BIS.Close()
+                        Advert_Spec_1.Add(WH11_2_Val_Next, New Bitmap(ImageStream))
+                        ImageStream.Close()
                     End If
                 End If
             End If
@@ -970,16 +966,16 @@ L0:
         End If
 ' Embedded resources are named as the product name, a dot, and the file name.
 L2:
-        Dim WSP1 As Assembly = Assembly.LoadFrom(Application.ExecutablePath)
-        Dim SPA1 As IO.Stream = WSP1.GetManifestResourceStream(Application.ProductName & "." & Advert_OneGIF)
-        If SPA1 Is Stream.Null = True Then
+        Dim ExeAsm As Assembly = Assembly.LoadFrom(Application.ExecutablePath)
+        Dim ResourceStream As IO.Stream = ExeAsm.GetManifestResourceStream(Application.ProductName & "." & Advert_OneGIF)
+        If ResourceStream Is Stream.Null = True Then
             GoTo L2
         Else
             If Advert_One.ContainsKey(Advert_OneVal_Next) = False Then
-                Advert_One.Add(Advert_OneVal_Next, New Bitmap(SPA1))
+                Advert_One.Add(Advert_OneVal_Next, New Bitmap(ResourceStream))
             End If
-            SPA1.Close()
-            SPA1.Dispose()
+            ResourceStream.Close()
+            ResourceStream.Dispose()
         End If
 L4:
 
@@ -1027,22 +1023,17 @@ L10:
     ''' </summary>
     Public Shared Sub WH11_1_DownloadImages_Task()
         On Error Resume Next
-        Dim SP1 As String
-        Dim TFNP As String = CultureInfo.CurrentUICulture.TwoLetterISOLanguageName.ToLower
-        Dim TLFN As String = RegionInfo.CurrentRegion.ThreeLetterWindowsRegionName.ToLower
-        SP1 = Application.ProductVersion
         Dim Advert_OneGIF As String = "sight_1000_en_gen_" & CStr(WH11_1_Val_Next) & ".gif"
         If My.Computer.Network.IsAvailable = True Then
             If My.Computer.Network.Ping("http://www.vendor.example/") = True Then
-                Dim CT As String = PelronorBTN_Website
                 Advert_One.Add(WH11_1_Val_Next, New Bitmap(New IO.MemoryStream(New WebClient().DownloadData("http://www.vendor.example/wh/sight/tw_ft.png"))))
                 Exit Sub
             End If
         End If
         If WH11_1.Enabled = True And Advert_One.ContainsKey(WH11_1_Val_Next) = False Then
-            Dim A1 As Assembly = Assembly.LoadFrom(Application.ExecutablePath)
-            Dim S1 As IO.Stream = A1.GetManifestResourceStream("Sight." & Advert_OneGIF)
-            Advert_One.Add(WH11_1_Val_Next, New Bitmap(S1))
+            Dim ExeAsm As Assembly = Assembly.LoadFrom(Application.ExecutablePath)
+            Dim ResourceStream As IO.Stream = ExeAsm.GetManifestResourceStream("Sight." & Advert_OneGIF)
+            Advert_One.Add(WH11_1_Val_Next, New Bitmap(ResourceStream))
             Exit Sub
         End If
     End Sub

@@ -2,7 +2,6 @@ Imports System.Security.Principal, System.Runtime.InteropServices, Microsoft.Win
 
 Namespace UAC
 Public NotInheritable Class VistaSecurity
-    Inherits Object
 
     ' elevation 
     Public Const BCM_FIRST As Int32 = &H1600 'BCM_FIRST
@@ -53,7 +52,7 @@ Public NotInheritable Class VistaSecurity
         Info.Verb = "runas" ' indicates to elevate
 
         Try
-            Dim DiagStarter As Process = Process.Start(Info)
+            Process.Start(Info)
         Catch ex As System.ComponentModel.Win32Exception
             ' did probably not accept the UAC dialog. 
             Exit Sub
@@ -65,42 +64,40 @@ Public NotInheritable Class VistaSecurity
         ' Any error, including a declined prompt or a missing file, jumps to GenErr and returns
         ' silently.
         On Error GoTo GenErr
-        Dim DiagStarter As Process
         ' HKEY_LOCAL_MACHINE\SOFTWARE\Pelronor 
-        Dim ChkStringII As Object = Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Pelronor", "InstallSTR", Nothing) & Application
+        Dim ExePath As Object = Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Pelronor", "InstallSTR", Nothing) & Application
         ' The renaming happens after the folder is built. For example, "Unit Converter" runs
         ' "<InstallSTR>Unit Converter\Converter.exe".
         If Application = "Unit Converter" Then Application = "Converter"
         If Application = "vFlash Card" Then Application = "vFlashCard"
-        ChkStringII = ChkStringII & "\" & Application & ".exe"
+        ExePath = ExePath & "\" & Application & ".exe"
         Dim Info As New System.Diagnostics.ProcessStartInfo
         Info.UseShellExecute = True
-        Info.FileName = ChkStringII
+        Info.FileName = ExePath
         Info.Verb = "runas" ' indicates to elevate
-        DiagStarter = Process.Start(Info)
+        Process.Start(Info)
 GenErr:
     End Sub
 
     Public Shared Sub Launcher_Admin(ByVal ApplicationSTR As String, Optional ByVal Pelronor_Application As Boolean = True)
 
-        Dim ChkReg As String
+        Dim ExePath As String
         On Error GoTo GenErr
-        ChkReg = Nothing
         If Pelronor_Application = True Then
             ' The path is read from the Launcher value named by ApplicationSTR. Otherwise
             ' ApplicationSTR is taken as the path itself.
-            ChkReg = Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Pelronor\Launcher", ApplicationSTR, Nothing)
+            ExePath = Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Pelronor\Launcher", ApplicationSTR, Nothing)
         Else
-            ChkReg = ApplicationSTR
+            ExePath = ApplicationSTR
         End If
 
         ' A missing value or file returns here, before any UAC prompt is shown.
-        If FileIO.FileSystem.FileExists(ChkReg) = False Then Exit Sub
+        If FileIO.FileSystem.FileExists(ExePath) = False Then Exit Sub
 
         Dim Info As New System.Diagnostics.ProcessStartInfo
         With Info
             .UseShellExecute = True
-            .FileName = ChkReg
+            .FileName = ExePath
 
             .Verb = "runas" ' indicates to elevate
         End With

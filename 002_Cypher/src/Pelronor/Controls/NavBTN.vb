@@ -25,9 +25,7 @@ Public Class NavBTN
 
         ' A fixed 15 x 36 size is set at construction; sizes set later by the designer or the
         ' caller replace it.
-        Dim RIMG_Size As New Size(15, 36)
-
-        Me.Size = RIMG_Size
+        Me.Size = New Size(15, 36)
     End Sub
     ''' <summary>
     ''' Images follow Direction only when Refresh runs, so call it again after changing Direction.
@@ -35,18 +33,18 @@ Public Class NavBTN
     Public Overrides Sub Refresh()
         With Me
             If .Direction = DirectionEnum.Left Then
-1:              Nav_Background = My.Resources.Nav_Left
+                Nav_Background = My.Resources.Nav_Left
                 Nav_Normal = My.Resources.Nav_Left_Normal
                 Nav_Hover = My.Resources.Nav_Left_Hover
                 Nav_Press = My.Resources.Nav_Left_Press
             ElseIf .Direction = DirectionEnum.Right Then
-2:              Nav_Background = My.Resources.Nav_Right
+Right_Images:    Nav_Background = My.Resources.Nav_Right
                 Nav_Normal = My.Resources.Nav_Right_Normal
                 Nav_Hover = My.Resources.Nav_Right_Hover
                 Nav_Press = My.Resources.Nav_Right_Press
             Else
                 .Direction = DirectionEnum.Left
-                GoTo 2
+                GoTo Right_Images
             End If
         End With
         MyBase.BackgroundImage = Nav_Background

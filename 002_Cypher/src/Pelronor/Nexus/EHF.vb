@@ -1,4 +1,3 @@
-Imports Microsoft
 Imports Microsoft.Win32
 Imports System.IO
 
