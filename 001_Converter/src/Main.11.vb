@@ -55,21 +55,21 @@ Partial Public Class main
                 If GetValue(RegSTR, "Int_Unit_" & Slot_INT, Nothing) = Nothing And _
                     GetValue(RegSTR, "Con_Unit_" & Slot_INT, Nothing) = Nothing And _
                     GetValue(RegSTR, "Den_Unit_" & Slot_INT, Nothing) = Nothing And _
-                    Getvalue(RegSTR, "Conversion_Group_" & Slot_INT, Nothing) = Nothing And _
+                    GetValue(RegSTR, "Conversion_Group_" & Slot_INT, Nothing) = Nothing And _
                     GetValue(RegSTR, "Thumb_" & Slot_INT, Nothing) Is Nothing Then
 
                     ' The group name is the first menu item's text up to its first space, or the
                     ' whole text if it has none. For example, "Mass Units" becomes "Mass".
                     Dim SlotSep_IN As Integer = Me.Conversion_Menu.MenuItems.Item(0).Text.IndexOf(" ")
-                    Dim ConverGroup_STR As String = Nothing
+                    Dim ConversionGroup_STR As String = Nothing
 
                     If SlotSep_IN = -1 Then
-                        ConverGroup_STR = Me.Conversion_Menu.MenuItems.Item(0).Text
+                        ConversionGroup_STR = Me.Conversion_Menu.MenuItems.Item(0).Text
                     Else
-                        ConverGroup_STR = Me.Conversion_Menu.MenuItems.Item(0).Text.Remove(SlotSep_IN)
+                        ConversionGroup_STR = Me.Conversion_Menu.MenuItems.Item(0).Text.Remove(SlotSep_IN)
                     End If
 
-                    SetValue(RegSTR, "Conversion_Group_" & Slot_INT, ConverGroup_STR)
+                    SetValue(RegSTR, "Conversion_Group_" & Slot_INT, ConversionGroup_STR)
                     SetValue(RegSTR, "Int_Unit_" & Slot_INT, Int_Unit, RegistryValueKind.String)
                     SetValue(RegSTR, "Den_Unit_" & Slot_INT, Den_Unit, RegistryValueKind.String)
                     SetValue(RegSTR, "Con_Unit_" & Slot_INT, Con_Unit, RegistryValueKind.String)
@@ -253,12 +253,12 @@ Partial Public Class main
         ' stage's controls. Reversing the order would hide what was just shown.
         If SPC_Cooking_Stage <> 0 Then
 
-            With CType(SPC_Cooking_Recipe_DescBTN, Object)
+            With SPC_Cooking_Recipe_DescBTN
                 .Enabled = False
                 .Visible = False
             End With
 
-            With CType(SPC_Cooking_Recipe_DescTXT, TextBox)
+            With SPC_Cooking_Recipe_DescTXT
                 .Enabled = False
                 .Visible = False
             End With
@@ -353,7 +353,7 @@ Partial Public Class main
                     .Enabled = False
                     .Visible = True
                 End With
-                With CType(SPC_Cooking_Recipe_DescBTN, Object)
+                With SPC_Cooking_Recipe_DescBTN
                     .Enabled = True
                     .Visible = True
                 End With

@@ -13,13 +13,13 @@ Public Class Migration_Dialog
         Import
         Export
     End Enum
-    Public Enum UtilityCate
+    Public Enum UtilityCategory
         QCS
         RCP
         PRO
     End Enum
     Public Property Utility As UtilityType = UtilityType.Import
-    Public Property Categor As UtilityCate = UtilityCate.QCS
+    Public Property Category As UtilityCategory = UtilityCategory.QCS
     Public Property MinVer As String
     'Export and import variables (for code)
     Public Property qcs_ThumbP As String
@@ -167,8 +167,8 @@ Public Class Migration_Dialog
         End Select
 
         'The background, decription and thumbnail change based on the category (e.g., pro Profile, Telrivan Quick Conversions, RCP Recipes)
-        Select Case Categor
-            Case UtilityCate.QCS
+        Select Case Category
+            Case UtilityCategory.QCS
                 'Background image changes based on import or export
                 If Utility = UtilityType.Import Then
                     Me.BackgroundImage = My.Resources.Background_Import_QCS
@@ -220,7 +220,7 @@ Public Class Migration_Dialog
                     Catch ex As Exception
                     End Try
                 End If
-            Case UtilityCate.RCP
+            Case UtilityCategory.RCP
                 'Background image changes based on import or export
                 If Utility = UtilityType.Import Then
                     Me.BackgroundImage = My.Resources.Background_Import_Recipe
@@ -249,7 +249,7 @@ Public Class Migration_Dialog
                 Thumbnail_Pic.Visible = False
                 ' Only recipes offer printing. FRM_ReInitiate hides the button again.
                 Button_Print.Visible = True
-            Case UtilityCate.PRO
+            Case UtilityCategory.PRO
                 'Background image changes based on import or export
                 If Utility = UtilityType.Import Then
                     Me.BackgroundImage = My.Resources.Background_Import_PRO

@@ -9,9 +9,8 @@ Public Module UC20_Module
 		Pelronor_Red = Color.FromArgb(255, Color.FromArgb(8985116))
 		Pelronor_Green = Color.FromArgb(255, Color.FromArgb(31026)) 'Pelronor Green
 
-		' Each channel passes through Byte, so a constant outside 0 to 255 fails at compile time.
-		UC20_Button_ForeColor = Color.FromArgb(CType(CType(98, Byte), Integer), CType(CType(140, Byte), Integer), CType(CType(178, Byte), Integer))
-		UC20_Button_BackColor = Color.FromArgb(CType(CType(33, Byte), Integer), CType(CType(66, Byte), Integer), CType(CType(87, Byte), Integer))
+		UC20_Button_ForeColor = Color.FromArgb(98, 140, 178)
+		UC20_Button_BackColor = Color.FromArgb(33, 66, 87)
 
         ' Rebuilt from the ARGB value, this is not a named colour and does not compare equal to
         ' Color.DimGray.
@@ -26,17 +25,17 @@ Public Module UC20_Module
         On Error GoTo oops
         Dim ByteArray() As Byte
         Dim ASM As Reflection.Assembly = Nothing
-        Dim Cyper_Location As String = Nothing
+        Dim Cypher_Location As String = Nothing
         Dim ExternalClass As System.Type = Nothing
 
         If Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Pelronor", "CoreSTR", Nothing) = Nothing Then
-            Cyper_Location = "C:\Program Files\Pelronor\Launcher\Cypher.dll"
+            Cypher_Location = "C:\Program Files\Pelronor\Launcher\Cypher.dll"
         Else
             ' CoreSTR is appended directly here, so the path only resolves if the value ends with
             ' a backslash. The other loaders insert one themselves.
-            Cyper_Location = Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Pelronor", "CoreSTR", Nothing) & "Cypher.dll"
+            Cypher_Location = Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Pelronor", "CoreSTR", Nothing) & "Cypher.dll"
         End If
-        ASM = Reflection.Assembly.LoadFrom(Cyper_Location)
+        ASM = Reflection.Assembly.LoadFrom(Cypher_Location)
         ExternalClass = ASM.GetType("Cypher.Cypher")
         ByteArray = ExternalClass.InvokeMember("GetByteArrayFromImage", Reflection.BindingFlags.InvokeMethod, Nothing, "", New Object() {IMG})
         Return ByteArray
@@ -47,16 +46,16 @@ oops:       Return Nothing
     Function PresetMode(Mode As Integer) As DialogResult
         On Error GoTo oops
         Dim CypherASM As Reflection.Assembly = Nothing
-        Dim Cyper_Location As String = Nothing
+        Dim Cypher_Location As String = Nothing
         Dim ExternalClass As System.Type = Nothing
         Dim PresetModeRSLT As Object = Nothing
 
         If Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Pelronor", "CoreSTR", Nothing) = Nothing Then
-            Cyper_Location = "C:\Program Files\Pelronor\Launcher\Cypher.dll"
+            Cypher_Location = "C:\Program Files\Pelronor\Launcher\Cypher.dll"
         Else
-            Cyper_Location = Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Pelronor", "CoreSTR", "C:\Program Files\Pelronor\Launcher\") & "\Cypher.dll"
+            Cypher_Location = Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Pelronor", "CoreSTR", "C:\Program Files\Pelronor\Launcher\") & "\Cypher.dll"
         End If
-        CypherASM = Reflection.Assembly.LoadFrom(Cyper_Location)
+        CypherASM = Reflection.Assembly.LoadFrom(Cypher_Location)
         ExternalClass = CypherASM.GetType("Cypher.Cypher")
         PresetModeRSLT = ExternalClass.InvokeMember("PresetMode", Reflection.BindingFlags.InvokeMethod, Nothing, "", New Object() {Mode})
 
@@ -67,16 +66,16 @@ oops:       Return Nothing
     Function PresetMode_Text(Code As String, Mode As Integer, Optional Text As String = Nothing) As DialogResult
         On Error GoTo oops
         Dim CypherASM As Reflection.Assembly = Nothing
-        Dim Cyper_Location As String = Nothing
+        Dim Cypher_Location As String = Nothing
         Dim ExternalClass As System.Type = Nothing
         Dim PresetModeRSLT As Object = Nothing
 
         If Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Pelronor", "CoreSTR", Nothing) = Nothing Then
-            Cyper_Location = "C:\Program Files\Pelronor\Launcher\Cypher.dll"
+            Cypher_Location = "C:\Program Files\Pelronor\Launcher\Cypher.dll"
         Else
-            Cyper_Location = Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Pelronor", "CoreSTR", "C:\Program Files\Pelronor\Launcher\") & "\Cypher.dll"
+            Cypher_Location = Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Pelronor", "CoreSTR", "C:\Program Files\Pelronor\Launcher\") & "\Cypher.dll"
         End If
-        CypherASM = Reflection.Assembly.LoadFrom(Cyper_Location)
+        CypherASM = Reflection.Assembly.LoadFrom(Cypher_Location)
         ExternalClass = CypherASM.GetType("Cypher.Cypher")
         PresetModeRSLT = ExternalClass.InvokeMember("PresetMode_Text", Reflection.BindingFlags.InvokeMethod, Nothing, "", New Object() {Code, Mode, Text})
 
@@ -87,16 +86,16 @@ oops:       Return Nothing
     Public Function ProcessRunning(Application As String) As Boolean
         On Error GoTo oy
         Dim CypherASM As Reflection.Assembly = Nothing
-        Dim Cyper_Location As String = Nothing
+        Dim Cypher_Location As String = Nothing
         Dim ExternalClass As System.Type = Nothing
         Dim ProcessRunningRTN As Boolean
         If Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Pelronor", "CoreSTR", Nothing) = Nothing Then
-            Cyper_Location = "C:\Program Files\Pelronor\Launcher\Cypher.dll"
+            Cypher_Location = "C:\Program Files\Pelronor\Launcher\Cypher.dll"
         Else
-            Cyper_Location = Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Pelronor", "CoreSTR", "C:\Program Files\Pelronor\Launcher\") & "\Cypher.dll"
+            Cypher_Location = Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Pelronor", "CoreSTR", "C:\Program Files\Pelronor\Launcher\") & "\Cypher.dll"
         End If
 
-        CypherASM = Reflection.Assembly.LoadFrom(Cyper_Location)
+        CypherASM = Reflection.Assembly.LoadFrom(Cypher_Location)
         ExternalClass = CypherASM.GetType("Cypher.Cypher")
         ProcessRunningRTN = ExternalClass.InvokeMember("ProcessesRunning", Reflection.BindingFlags.InvokeMethod, Nothing, "", New Object() {Application})
 
@@ -111,19 +110,19 @@ oy:     Return Nothing
     ''' </summary>
     Function SetImageOpacity(ByVal imgPic As System.Drawing.Image, ByVal imgOpac As Double) As System.Drawing.Image
         Dim CypherASM As Reflection.Assembly = Nothing
-        Dim Cyper_Location As String = Nothing
+        Dim Cypher_Location As String = Nothing
         Dim ExternalClass As System.Type = Nothing
-        Dim RturnIMG As System.Drawing.Image
+        Dim ReturnIMG As System.Drawing.Image
         If Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Pelronor", "CoreSTR", Nothing) = Nothing Then
-            Cyper_Location = "C:\Program Files\Pelronor\Launcher\Cypher.dll"
+            Cypher_Location = "C:\Program Files\Pelronor\Launcher\Cypher.dll"
         Else
-            Cyper_Location = Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Pelronor", "CoreSTR", "C:\Program Files\Pelronor\Launcher\") & "\Cypher.dll"
+            Cypher_Location = Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Pelronor", "CoreSTR", "C:\Program Files\Pelronor\Launcher\") & "\Cypher.dll"
         End If
-        CypherASM = Reflection.Assembly.LoadFrom(Cyper_Location)
+        CypherASM = Reflection.Assembly.LoadFrom(Cypher_Location)
         ExternalClass = CypherASM.GetType("Cypher.Cypher")
-        RturnIMG = ExternalClass.InvokeMember("SetImageOpacity", Reflection.BindingFlags.InvokeMethod, Nothing, "", New Object() {imgPic, imgOpac})
+        ReturnIMG = ExternalClass.InvokeMember("SetImageOpacity", Reflection.BindingFlags.InvokeMethod, Nothing, "", New Object() {imgPic, imgOpac})
 
-        Return RturnIMG
+        Return ReturnIMG
 
     End Function
     Sub Cypher_PrefSize(Ctrl As Control, Optional Excl_Width As Boolean = False, Optional Excl_Height As Boolean = False)
@@ -133,7 +132,6 @@ oy:     Return Nothing
                 ' Grows only when the preferred width exceeds the current one and is strictly
                 ' under MaximumSize. A MaximumSize of 0 therefore never passes.
                 If .PreferredSize.Width < .MaximumSize.Width And .PreferredSize.Width > .Size.Width Then
-                    Dim X As Double = .Width - .PreferredSize.Width
                     NW = .PreferredSize.Width
                 End If
             End If
@@ -230,12 +228,12 @@ Oops:   Return Nothing
         End Try
 
     End Function
-    Friend Function EF_Decrypt_1000(ByVal PlainText As String, ByVal Password As String, ByVal Salt As String, Optional KeySizeINT As Integer = 128) As String
+    Friend Function EF_Decrypt_1000(ByVal CypherText As String, ByVal Password As String, ByVal Salt As String, Optional KeySizeINT As Integer = 128) As String
         Try
 
             Dim CypherASM As Reflection.Assembly = System.Reflection.Assembly.LoadFrom(main.CoreSTR & "\Cypher.dll")
             Dim ExternalClass As System.Type = CypherASM.GetType("Cypher.Pelronor.Functions.Encryption")
-            Dim RSLT As Object = ExternalClass.InvokeMember("EF_Decrypt_1000", Reflection.BindingFlags.InvokeMethod, Nothing, "", New Object() {PlainText, Password, Salt, KeySizeINT})
+            Dim RSLT As Object = ExternalClass.InvokeMember("EF_Decrypt_1000", Reflection.BindingFlags.InvokeMethod, Nothing, "", New Object() {CypherText, Password, Salt, KeySizeINT})
 
             Return RSLT.ToString
 
@@ -374,14 +372,14 @@ Oops:   Return Nothing
 		End Sub
 		Public Overrides Sub UpButton()
 			' The caret is hidden before the base class changes the selection.
-			main.Hide_Carat()
+			main.Hide_Caret()
 			With Me
 				If .Items.Count = 1 Then .SelectedIndex = 0
 			End With
 			MyBase.UpButton()
 		End Sub
 		Public Overrides Sub DownButton()
-			main.Hide_Carat()
+			main.Hide_Caret()
 			With Me
 				If .Items.Count = 1 Then .SelectedIndex = 0
 			End With

@@ -4,17 +4,12 @@ Partial Public Class main
 	Inherits Form
 
 #Region "Initialize"
-	'Options
-	'True Values
-	'True Options
-
 	Dim QC_Last As Integer
 	Dim QC_First As Integer
 	Dim QC_Start As Integer = 1
 
 #End Region
 
-	''#QUICK_CONVERT_DETECTION
 	''' <summary>
 	''' Fills the five Quick Convert buttons from the saved slots: Direction 0 from the first slot, 1
 	''' one saved slot further up, 2 one further down while saved slots follow the last one shown.
@@ -63,14 +58,14 @@ Partial Public Class main
 					Next
 
 					CtrlA.BackColor = Color.Transparent
-					DirectCast(CtrlA, Label).BackgroundImage = My.Resources.Button_Back
+					CtrlA.BackgroundImage = My.Resources.Button_Back
 					CtrlA.Image = My.Resources.Button_Normal
 					GlobalToolTip.SetToolTip(ControlFN, "Empty Quick-Convert Slot")
 					GoTo TopDownSlotOP
 				End If
 Skip:
 				CtrlA.BackColor = Color.Transparent
-				DirectCast(CtrlA, Label).BackgroundImage = QC_Slot_Thumb(Registry.GetValue(RegQCSTR, "Int_Unit_" & AS_ID, Nothing), AS_ID, True)
+				CtrlA.BackgroundImage = QC_Slot_Thumb(Registry.GetValue(RegQCSTR, "Int_Unit_" & AS_ID, Nothing), AS_ID, True)
 				CtrlA.Image = My.Resources.Button_Normal
 				GlobalToolTip.SetToolTip(ControlFN, "Convert " & Registry.GetValue(RegQCSTR, "Int_UnitSTR_" & AS_ID, Nothing) & " to " & Registry.GetValue(RegQCSTR, "Con_UnitSTR_" & AS_ID, Nothing))
 				' An Integer set to Nothing is 0 and slot numbers start at 1, so 0 here means no
@@ -83,7 +78,7 @@ Skip:
 TopDownSlotOP:
 				' The slot number goes into the tag for empty buttons too, so every button knows
 				' its position.
-				DirectCast(CtrlA, Label).BackgroundImage.Tag = AS_ID
+				CtrlA.BackgroundImage.Tag = AS_ID
 				CtrlA = Nothing
 				AS_ID = AS_ID + 1
 				I = I + 1
@@ -121,7 +116,6 @@ TopDownSlotOP:
 
 	End Sub
 
-	''#---------------------------US_CONVERTER_GLOBS-----------------------------#
 	Protected Friend Function IntrConvert(IntUnit As String, ConUnit As String, DenUnit As String) As Double
 		On Error Resume Next
 
@@ -154,9 +148,9 @@ TopDownSlotOP:
 		' 500 ml. Dividing by the "ml-l" factor of 1000 then gives 0.5 l.
 		Select Case GetIntrUSTRA
 			Case "mg"
-				Con_Val = CStr(CDbl(GetIntrUVA) / CDbl(GetBasUVA))
+				Con_Val = CStr(GetIntrUVA / GetBasUVA)
 			Case "ml"
-				Con_Val = CStr(CDbl(GetBasUVA) * CDbl(GetIntrUVA))
+				Con_Val = CStr(GetBasUVA * GetIntrUVA)
 		End Select
 		Dim GetConUVA As Double = CDbl(Con_Val) / UC20CA.Item(GetConUSTRA & "-" & Con_Unit)
 		' The decimal places come from the registry and default to 3.
@@ -280,7 +274,7 @@ TopDownSlotOP:
 		Return "Unexpected Error"
 	End Function
 
-	Protected Friend Sub IsQCSlot() ''#NEW
+	Protected Friend Sub IsQCSlot()
 		On Error GoTo 1
 		Dim QC_ As Integer
 		Dim Reg As String = RegSTR & "\Quick_Convert"
@@ -296,18 +290,18 @@ TopDownSlotOP:
 		While SlotCount <> SlotCountCache + 1
 			' A matching slot turns the button into Delete and stores that slot number in the tag.
 			If ((Registry.GetValue(Reg, "Int_Unit_" & SlotCount, Nothing) = Int_Unit) And (Registry.GetValue(Reg, "Con_Unit_" & SlotCount, Nothing) = Con_Unit) And (Registry.GetValue(Reg, "Den_Unit_" & SlotCount, Nothing) = Den_Unit)) Then
-				DirectCast(Option_QConBTN, Label).Text = "Delete"
-				DirectCast(Option_QConBTN, Label).BackgroundImage.Tag = SlotCount.ToString
+				Option_QConBTN.Text = "Delete"
+				Option_QConBTN.BackgroundImage.Tag = SlotCount.ToString
 				Return
 			End If
 			SlotCount += 1
 		End While
 
 		QC_ = (Registry.CurrentUser.OpenSubKey("Software\Pelronor\Unit Converter\Quick_Convert", True).ValueCount / 8)
-		DirectCast(Option_QConBTN, Label).Text = "Save"
-		DirectCast(Option_QConBTN, Label).BackgroundImage.Tag = Nothing
+		Option_QConBTN.Text = "Save"
+		Option_QConBTN.BackgroundImage.Tag = Nothing
 
-		If DirectCast(Option_QConBTN, Label).Text = "Save" Then
+		If Option_QConBTN.Text = "Save" Then
 			Option_QConBTN.Enabled = True
 		Else
 			Option_QConBTN.Enabled = True

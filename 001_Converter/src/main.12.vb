@@ -266,12 +266,12 @@ CheckA:     For I = 0 To SPC_Cooking_IngredientTXT.Items.Count - 1 'check for du
         If Initiate_Selection_Bool Then Initiate_Selection()
     End Sub
 
-    Protected Friend Sub Hide_Carat()
+    Protected Friend Sub Hide_Caret()
         On Error Resume Next
         Hidecaret(IntPtr.Zero)
     End Sub
 
-    Protected Friend Sub Show_Carat()
+    Protected Friend Sub Show_Caret()
         On Error Resume Next
         Showcaret(IntPtr.Zero)
     End Sub

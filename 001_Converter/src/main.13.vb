@@ -201,7 +201,7 @@ OnError:
         'Parse Import_Xml
         With Import_XML.Root
             'Validate ProductName and Verison
-            If Me.ProductName = .Element("Meta").Element("App").Value.ToString And New Version(Me.ProductVersion) >= New Version(.Element("Meta").Element("Min_Ver").Value.ToString) Then
+            If Me.ProductName = .Element("Meta").Element("App").Value And New Version(Me.ProductVersion) >= New Version(.Element("Meta").Element("Min_Ver").Value) Then
                 'Group Spec Selected by User
                 Spec_Element = .Element(Spec)
                 Spec_Val(0) = Spec_Element.Element("Con_Unit").Value
@@ -209,8 +209,8 @@ OnError:
                 Spec_Val(2) = Spec_Element.Element("Conversion_Group").Value
                 Spec_Val(3) = Spec_Element.Element("Den_Unit").Value
                 Spec_Val(4) = Spec_Element.Element("Int_Unit").Value
-                Spec_Val(5) = Spec_Element.Element("Int_UnitSTR").Value.ToString
-                Spec_Val(6) = Spec_Element.Element("Intr_Convert").Value.ToString
+                Spec_Val(5) = Spec_Element.Element("Int_UnitSTR").Value
+                Spec_Val(6) = Spec_Element.Element("Intr_Convert").Value
                 Spec_Val(7) = Spec_Element.Element("Thumb").Value
                 Spec_Element = Nothing
                 'Validate Specs
@@ -346,19 +346,19 @@ OnError:
         With Import_XML.Root.Element("Spec_0")
             'Parse Recipe Details        
             SPC_Cooking_Recipe_NameSTR = Nothing
-            SPC_Cooking_Recipe_NameSTR = .Element("RCP_Name").Value.ToString
+            SPC_Cooking_Recipe_NameSTR = .Element("RCP_Name").Value
             If SPC_Cooking_Recipe_NameSTR = Nothing Then SPC_Cooking_Recipe_NameSTR = "Untitled Recipe"
             SPC_Cooking_Recipe_NameTXT.Text = SPC_Cooking_Recipe_NameSTR
 
             'Display Recipe Description
             SPC_Cooking_Recipe_Desc = Nothing
-            SPC_Cooking_Recipe_Desc = .Element("RCP_Desc").Value.ToString
+            SPC_Cooking_Recipe_Desc = .Element("RCP_Desc").Value
             If SPC_Cooking_Recipe_Desc = Nothing Then SPC_Cooking_Recipe_Desc = "Enter Recipe Description"
             SPC_Cooking_Recipe_DescTXT.Text = SPC_Cooking_Recipe_Desc
 
             'Display Recipe Serving
             SPC_Cooking_Recipe_ServeINT = 0
-            SPC_Cooking_Recipe_ServeINT = .Element("RCP_Serve").Value.ToString
+            SPC_Cooking_Recipe_ServeINT = .Element("RCP_Serve").Value
             If SPC_Cooking_Recipe_ServeINT = 0 Then SPC_Cooking_Recipe_ServeINT = 1
             SPC_Cooking_Recipe_ServeNUD.Value = SPC_Cooking_Recipe_ServeINT
 
@@ -366,14 +366,14 @@ OnError:
             IngredIndx_INT = 0
             For Each Spec_Element In .Elements
                 If Spec_Element.Name.LocalName.StartsWith("Ingred_Name_") Then
-                    SPC_Cooking_IngredName(IngredIndx_INT) = Spec_Element.Value.ToString
+                    SPC_Cooking_IngredName(IngredIndx_INT) = Spec_Element.Value
                     SPC_Cooking_IngredientTXT.Items.Add(SPC_Cooking_IngredName(IngredIndx_INT))
 
                 ElseIf Spec_Element.Name.LocalName.StartsWith("Ingred_Qty_") Then
-                    SPC_Cooking_IngredQuan(IngredIndx_INT) = Spec_Element.Value.ToString
+                    SPC_Cooking_IngredQuan(IngredIndx_INT) = Spec_Element.Value
 
                 ElseIf Spec_Element.Name.LocalName.StartsWith("Ingred_Unit_") Then
-                    SPC_Cooking_IngredUnit(IngredIndx_INT) = Spec_Element.Value.ToString
+                    SPC_Cooking_IngredUnit(IngredIndx_INT) = Spec_Element.Value
 
                 End If
 

@@ -15,20 +15,20 @@ Partial Public Class main
         REG_ProConfig = XDocument.Load(XmlReader.Create(xTextReader, New XmlReaderSettings With {.DtdProcessing = DtdProcessing.Prohibit}))
 
         Dim Sub_Node As XElement = REG_ProConfig.Root.Element("Spec_0")
-        If IsNumeric(Sub_Node.Element("DP").Value.ToString) Then Registry.SetValue(RegSTR, "DP", Sub_Node.Element("DP").Value.ToString, RegistryValueKind.DWord)
-        If IsNumeric(Sub_Node.Element("DS").Value.ToString) Then Registry.SetValue(RegSTR, "DS", Sub_Node.Element("DS").Value.ToString, RegistryValueKind.DWord)
-        Registry.SetValue(RegSTR, "IN", Sub_Node.Element("IN").Value.ToString)
-        Registry.SetValue(RegSTR, "Area_Int", Sub_Node.Element("Area_Int").Value.ToString, RegistryValueKind.String)
-        Registry.SetValue(RegSTR, "Area_Con", Sub_Node.Element("Area_Con").Value.ToString, RegistryValueKind.String)
-        Registry.SetValue(RegSTR, "Den_Int", Sub_Node.Element("Den_Int").Value.ToString, RegistryValueKind.String)
-        Registry.SetValue(RegSTR, "Length_Int", Sub_Node.Element("Length_Int").Value.ToString, RegistryValueKind.String)
-        Registry.SetValue(RegSTR, "Length_Con", Sub_Node.Element("Length_Con").Value.ToString, RegistryValueKind.String)
-        Registry.SetValue(RegSTR, "Mass_Int", Sub_Node.Element("Mass_Int").Value.ToString, RegistryValueKind.String)
-        Registry.SetValue(RegSTR, "Mass_Con", Sub_Node.Element("Mass_Con").Value.ToString, RegistryValueKind.String)
-        Registry.SetValue(RegSTR, "Temperature_Int", Sub_Node.Element("Temp_Int").Value.ToString, RegistryValueKind.String)
-        Registry.SetValue(RegSTR, "Temperature_Con", Sub_Node.Element("Temp_Con").Value.ToString, RegistryValueKind.String)
-        Registry.SetValue(RegSTR, "Volume_Int", Sub_Node.Element("Volume_Int").Value.ToString, RegistryValueKind.String)
-        Registry.SetValue(RegSTR, "Volume_Con", Sub_Node.Element("Volume_Con").Value.ToString, RegistryValueKind.String)
+        If IsNumeric(Sub_Node.Element("DP").Value) Then Registry.SetValue(RegSTR, "DP", Sub_Node.Element("DP").Value, RegistryValueKind.DWord)
+        If IsNumeric(Sub_Node.Element("DS").Value) Then Registry.SetValue(RegSTR, "DS", Sub_Node.Element("DS").Value, RegistryValueKind.DWord)
+        Registry.SetValue(RegSTR, "IN", Sub_Node.Element("IN").Value)
+        Registry.SetValue(RegSTR, "Area_Int", Sub_Node.Element("Area_Int").Value, RegistryValueKind.String)
+        Registry.SetValue(RegSTR, "Area_Con", Sub_Node.Element("Area_Con").Value, RegistryValueKind.String)
+        Registry.SetValue(RegSTR, "Den_Int", Sub_Node.Element("Den_Int").Value, RegistryValueKind.String)
+        Registry.SetValue(RegSTR, "Length_Int", Sub_Node.Element("Length_Int").Value, RegistryValueKind.String)
+        Registry.SetValue(RegSTR, "Length_Con", Sub_Node.Element("Length_Con").Value, RegistryValueKind.String)
+        Registry.SetValue(RegSTR, "Mass_Int", Sub_Node.Element("Mass_Int").Value, RegistryValueKind.String)
+        Registry.SetValue(RegSTR, "Mass_Con", Sub_Node.Element("Mass_Con").Value, RegistryValueKind.String)
+        Registry.SetValue(RegSTR, "Temperature_Int", Sub_Node.Element("Temp_Int").Value, RegistryValueKind.String)
+        Registry.SetValue(RegSTR, "Temperature_Con", Sub_Node.Element("Temp_Con").Value, RegistryValueKind.String)
+        Registry.SetValue(RegSTR, "Volume_Int", Sub_Node.Element("Volume_Int").Value, RegistryValueKind.String)
+        Registry.SetValue(RegSTR, "Volume_Con", Sub_Node.Element("Volume_Con").Value, RegistryValueKind.String)
 
         Sub_Node = Nothing
 ExitSub:
@@ -139,10 +139,10 @@ EndSub:
         File_Contents = File.ReadAllText(FileSTR)
 
         Dim xTextReader As TextReader = New StringReader(File_Contents)
-        Dim EPF_Verion As String = File_Contents.Substring(File_Contents.LastIndexOf("_") + 1)
+        Dim EPF_Version As String = File_Contents.Substring(File_Contents.LastIndexOf("_") + 1)
 
         REM V1000: EFencrypt Added
-        If EPF_Verion = CStr(1000) Then
+        If EPF_Version = "1000" Then
             File_Contents = EF_Decrypt_1000(File_Contents.Remove(File_Contents.LastIndexOf("_")), EPF_EncryptPASS_1000, EPF_EncryptSALT_1000, 128)
             xTextReader = New StringReader(File_Contents)
         Else
@@ -152,10 +152,10 @@ EndSub:
         xDoc = XDocument.Load(XmlReader.Create(xTextReader, New XmlReaderSettings With {.DtdProcessing = DtdProcessing.Prohibit}))
         With xDoc.Root
             REM This Pelronor App Check
-            If Me.ProductName = .Element("Meta").Element("App").Value.ToString Then
+            If Me.ProductName = .Element("Meta").Element("App").Value Then
                 REM Version Check (Forward Preference Support)
-                If Not New Version(Me.ProductVersion) >= New Version(.Element("Meta").Element("Min_Ver").Value.ToString) Then
-                    Select Case .Element("Meta").Element("Type").Value.ToString.ToLower
+                If Not New Version(Me.ProductVersion) >= New Version(.Element("Meta").Element("Min_Ver").Value) Then
+                    Select Case .Element("Meta").Element("Type").Value.ToLower
                         Case "qcs" : PresetMode_Text("53", 3, "Unsupported Version")
                         Case "rcp" : PresetMode_Text("63", 3, "Unsupported Version")
                         Case "pro" : PresetMode_Text("73", 3, "Unsupported Version")
@@ -164,24 +164,24 @@ EndSub:
                 End If
 
                 REM Suppress Import
-                If Not SupressType = "" And Not .Element("Meta").Element("Type").Value.ToString.ToLower = SupressType Then Exit Sub
-                Select Case .Element("Meta").Element("Type").Value.ToString.ToLower
+                If Not SupressType = "" And Not .Element("Meta").Element("Type").Value.ToLower = SupressType Then Exit Sub
+                Select Case .Element("Meta").Element("Type").Value.ToLower
                     Case "qcs" : Dim Import_QCSDialog As New Migration_Dialog
                         With Import_QCSDialog
-                            .Utility = Migration_Dialog.UtilityType.Import : .Categor = Migration_Dialog.UtilityCate.QCS
+                            .Utility = Migration_Dialog.UtilityType.Import : .Category = Migration_Dialog.UtilityCategory.QCS
                             For Each xEle As XElement In xDoc.Root.Elements
                                 If xEle.Name.ToString.StartsWith("Spec_") Then
                                     REM QCS Spec
                                     Dim qcs_IntUnit_STR, qcs_ConUnit_STR, qcs_DenUnit_STR As String
                                     .qcs_ThumbP = xDoc.Root.Element(xEle.Name.ToString).Element("Thumb").Value
-                                    .qcs_IntSTR = xDoc.Root.Element(xEle.Name.ToString).Element("Int_UnitSTR").Value.ToString
-                                    .qcs_ConSTR = xDoc.Root.Element(xEle.Name.ToString).Element("Con_UnitSTR").Value.ToString
-                                    .qcs_IntCon = xDoc.Root.Element(xEle.Name.ToString).Element("Intr_Convert").Value.ToString
-                                    .qcs_DenSTR = xDoc.Root.Element(xEle.Name.ToString).Element("Den_Unit").Value.ToString
-                                    .MinVer = xDoc.Root.Element("Meta").Element("Min_Ver").Value.ToString
-                                    qcs_IntUnit_STR = xDoc.Root.Element(xEle.Name.ToString).Element("Int_Unit").Value.ToString
-                                    qcs_ConUnit_STR = xDoc.Root.Element(xEle.Name.ToString).Element("Con_Unit").Value.ToString
-                                    qcs_DenUnit_STR = xDoc.Root.Element(xEle.Name.ToString).Element("Den_Unit").Value.ToString
+                                    .qcs_IntSTR = xDoc.Root.Element(xEle.Name.ToString).Element("Int_UnitSTR").Value
+                                    .qcs_ConSTR = xDoc.Root.Element(xEle.Name.ToString).Element("Con_UnitSTR").Value
+                                    .qcs_IntCon = xDoc.Root.Element(xEle.Name.ToString).Element("Intr_Convert").Value
+                                    .qcs_DenSTR = xDoc.Root.Element(xEle.Name.ToString).Element("Den_Unit").Value
+                                    .MinVer = xDoc.Root.Element("Meta").Element("Min_Ver").Value
+                                    qcs_IntUnit_STR = xDoc.Root.Element(xEle.Name.ToString).Element("Int_Unit").Value
+                                    qcs_ConUnit_STR = xDoc.Root.Element(xEle.Name.ToString).Element("Con_Unit").Value
+                                    qcs_DenUnit_STR = xDoc.Root.Element(xEle.Name.ToString).Element("Den_Unit").Value
 
                                     REM Unique
                                     If Import_IsQCS(qcs_IntUnit_STR, qcs_ConUnit_STR, qcs_DenUnit_STR) Then
@@ -195,20 +195,20 @@ EndSub:
                         End With : Import_QCSDialog.Dispose()
                     Case "rcp" : Dim Import_RCPDialog As New Migration_Dialog
                         With Import_RCPDialog
-                            .Utility = Migration_Dialog.UtilityType.Import : .Categor = Migration_Dialog.UtilityCate.RCP
-                            .rcp_Name = xDoc.Root.Element("Spec_0").Element("RCP_Name").Value.ToString
-                            .rcp_Desc = xDoc.Root.Element("Spec_0").Element("RCP_Desc").Value.ToString
-                            .rcp_Serve = xDoc.Root.Element("Spec_0").Element("RCP_Serve").Value.ToString
+                            .Utility = Migration_Dialog.UtilityType.Import : .Category = Migration_Dialog.UtilityCategory.RCP
+                            .rcp_Name = xDoc.Root.Element("Spec_0").Element("RCP_Name").Value
+                            .rcp_Desc = xDoc.Root.Element("Spec_0").Element("RCP_Desc").Value
+                            .rcp_Serve = xDoc.Root.Element("Spec_0").Element("RCP_Serve").Value
                             .rcp_Contents = File_Contents
-                            .MinVer = xDoc.Root.Element("Meta").Element("Min_Ver").Value.ToString
+                            .MinVer = xDoc.Root.Element("Meta").Element("Min_Ver").Value
                             If .ShowDialog() = DialogResult.OK Then Import_RCP(File_Contents, False)
                         End With : Import_RCPDialog.Dispose()
                     Case "pro" : Dim Import_PRODialog As New Migration_Dialog
                         With Import_PRODialog
-                            .Utility = Migration_Dialog.UtilityType.Import : .Categor = Migration_Dialog.UtilityCate.PRO
-                            .pro_DP = xDoc.Root.Element("Spec_0").Element("DP").Value.ToString
-                            .pro_DS = xDoc.Root.Element("Spec_0").Element("DS").Value.ToString
-                            .pro_IN = xDoc.Root.Element("Spec_0").Element("IN").Value.ToString
+                            .Utility = Migration_Dialog.UtilityType.Import : .Category = Migration_Dialog.UtilityCategory.PRO
+                            .pro_DP = xDoc.Root.Element("Spec_0").Element("DP").Value
+                            .pro_DS = xDoc.Root.Element("Spec_0").Element("DS").Value
+                            .pro_IN = xDoc.Root.Element("Spec_0").Element("IN").Value
                             If .ShowDialog() = DialogResult.OK Then Import_PRO(File_Contents)
                         End With
                 End Select

@@ -16,25 +16,25 @@ Partial Public Class main
         On Error Resume Next
 
         ' Every item's DefaultItem is cleared first so only the current unit is shown in bold.
-        Dim MenuT, SPC_CookConversionUnitMnux As Object, Ks As String
+        Dim MenuT, UnitMI As Object, Ks As String
         For Each MenuT In Conversion_Menu.MenuItems
             MenuT.DefaultItem = False
         Next
         If Caller_Val <> 3 Then
-            For Each SPC_CookConversionUnitMnux In Conversion_Menu.MenuItems
+            For Each UnitMI In Conversion_Menu.MenuItems
                 ' This reads as (Tag = Nothing) = False, so only items that carry a Tag are
                 ' re-enabled.
-                If SPC_CookConversionUnitMnux.Tag = Nothing = False Then
-                    SPC_CookConversionUnitMnux.Enabled = True
+                If UnitMI.Tag = Nothing = False Then
+                    UnitMI.Enabled = True
                 End If
             Next
         Else
             ' Items whose Tag, prefixed with "ml-", is a key of UC20CA are disabled. They stay
             ' disabled until a popup with Caller_Val other than 3 enables tagged items again.
-            For Each SPC_CookConversionUnitMnux In Conversion_Menu.MenuItems
+            For Each UnitMI In Conversion_Menu.MenuItems
                 For Each Ks In UC20CA.Keys
-                    If Ks = "ml-" & SPC_CookConversionUnitMnux.Tag Then
-                        CType(SPC_CookConversionUnitMnux, MenuItem).Enabled = False
+                    If Ks = "ml-" & UnitMI.Tag Then
+                        CType(UnitMI, MenuItem).Enabled = False
                     End If
                 Next
             Next
@@ -202,7 +202,7 @@ Partial Public Class main
                 With SPC_Cooking_IngredientTXT
                     If .Text.ToLower = "ingredient name" Or .Text.ToLower = "untitled ingredient" Then
                         .Text = vbNullString
-                        Show_Carat()
+                        Show_Caret()
                     End If
                 End With
             End If
